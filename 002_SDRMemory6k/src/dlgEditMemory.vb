@@ -290,7 +290,7 @@ Public Class dlgEditMemory
     End Sub
     Private Sub udRFPower_ValueChanged(sender As Object, e As EventArgs) Handles udRFPower.ValueChanged
         If Not DisplayingMemory Then
-            memEdit.Memory.RFPower = udRFPower.Value
+            memEdit.RFPower = udRFPower.Value
         End If
     End Sub
     Private Sub udSquelch_ValueChanged(sender As Object, e As EventArgs) Handles udSquelch.ValueChanged

@@ -146,6 +146,10 @@ Public Class frmFrequencyScan
         ScanActive = Not ScanActive
     End Sub
 
+    Private Sub cboSlice_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboSlice.SelectedIndexChanged
+        ScanSlice = cboSlice.Text
+    End Sub
+
     Private Sub tbThreshold_Scroll(sender As Object, e As EventArgs) _
         Handles tbThreshold.Scroll
 

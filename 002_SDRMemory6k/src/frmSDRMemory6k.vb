@@ -77,7 +77,6 @@ Public Class frmSDRMemory6k
                                       MyInfo.Website, True, True)
 
       Dim ErrMsg As String = ""
-      Call CheckForNewVersion(ErrMsg)
       If Not CheckForNewVersion(sb) Then MsgBox(sb, MsgBoxStyle.Exclamation, "ERROR CHECKING FOR UPDATES!")
 
       ' Make sure SmartSDR is running before proceeding...
@@ -360,6 +359,7 @@ Public Class frmSDRMemory6k
 
       ' Evaluate the need to shut down if the user opted for this behaviour...
       If CloseWithSmartSDR And Not SmartSDRisRunning() Then
+        Call ExitProgram(False)
       End If
 
     Catch ex As Exception
@@ -535,10 +535,9 @@ Public Class frmSDRMemory6k
       Dim rw As System.Data.DataRowView = CType(bsMemories.List(RowNR), System.Data.DataRowView)
 
       If Not IsDBNull(rw("Group")) Then ToolTipstring = ToolTipstring & "Group:  " & rw("Group") & vbCrLf
-      If Not IsDBNull(rw("Description")) Then ToolTipstring = ToolTipstring & "Description:  " & rw("Description") & vbCrLf
+      If Not IsDBNull(rw("Name")) Then ToolTipstring = ToolTipstring & "Description:  " & rw("Name") & vbCrLf
       ' The frequency is shown to six decimals in MHz, so 14.074 shows as "14.074000 MHz".
-      If Not IsDBNull(rw("Frequency")) Then ToolTipstring = ToolTipstring & "RX Frequency:  " & Format(rw("Frequency"), "0.000000") & " MHz"
-      If Not IsDBNull(rw("VFO")) Then ToolTipstring = ToolTipstring & "  (VFO " & rw("VFO") & ")" & vbCrLf
+      If Not IsDBNull(rw("Frequency")) Then ToolTipstring = ToolTipstring & "RX Frequency:  " & Format(rw("Frequency"), "0.000000") & " MHz" & vbCrLf
       Dim ModeIndex As Byte
       Dim Mode As String = ""
       If IsDBNull(rw("Mode")) Then
@@ -571,6 +570,7 @@ Public Class frmSDRMemory6k
       tstxtRadio.Name = "tstxtRadio"
       tstxtRadio.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
       tstxtRadio.Alignment = ToolStripItemAlignment.Left
+      tstxtRadio.AutoSize = False
       tstxtRadio.Size = New Size(144, 22)
       tstxtRadio.TextBoxTextAlign = HorizontalAlignment.Center
       tstxtRadio.ReadOnly = True
@@ -612,6 +612,7 @@ Public Class frmSDRMemory6k
         Next
       End If
       DisplayActiveGroup()
+      If Application.OpenForms.OfType(Of frmMemoryScan).Any Then frmMemoryScan.GroupsChanged()
 
       Return True
 
@@ -627,6 +628,8 @@ Public Class frmSDRMemory6k
     Dim Groups As New List(Of String)               ' Declare the Groups collection
     Dim mList As New List(Of strucMemory)
     Call GetMyMemories(dsMemories, mList)
+    Groups.Add(ALL_GROUPS)
+    Groups.AddRange(GetGroups(mList))
 
     ' PROCESS EACH RECORD TO ADD TO THE GROUPS LISTING...
     If Not IsNothing(Groups) Then

@@ -469,8 +469,8 @@ Module modSDRMemory6k
     End Property
 
     ''' <summary>
-    ''' Clamped to the scan threshold limits on both read and write. With the default limits 16 and
-    ''' 110, the default stored value 0 reads back as 16.
+    ''' Clamped to the scan threshold limits on both read and write. With the default limits -127
+    ''' and -33, the default stored value 0 reads back as -33.
     ''' </summary>
     Friend Property FrequencyScanThreshold As Integer
         Get
@@ -830,7 +830,7 @@ Module modSDRMemory6k
                 .Rows.Add("CanChangeTXpower", False.ToString)
                 .Rows.Add("CloseWithSmartSDR", False.ToString)
                 .Rows.Add("DisplayFavorites", False.ToString)
-                .Rows.Add("EditMemryWindowPosition", "0, 0")
+                .Rows.Add("EditMemoryWindowPosition", "0, 0")
                 .Rows.Add("FavoritesButtonsPerRow", "5")
                 .Rows.Add("FavoritesWindowPosition", "0,0")
                 .Rows.Add("FavoritesWindowAlwaysOnTop", False.ToString)
@@ -842,7 +842,7 @@ Module modSDRMemory6k
                 .Rows.Add("FrequencyScanStepSize", "1" & strDec & "0")
                 .Rows.Add("FrequencyScanThreshold", "0")
                 .Rows.Add("FrequencyScanWindowAlwaysOnTop", False.ToString)
-                .Rows.Add("FrequencyScanWindowPosition", "0" & strDec & "0")
+                .Rows.Add("FrequencyScanWindowPosition", "0,0")
                 .Rows.Add("LastImportExportPath", MyInfo.DataPath)
                 .Rows.Add("MainWindowAlwaysOnTop", False.ToString)
                 ' Read back by StringToRectangle as X, Y, Width, Height.
@@ -859,8 +859,8 @@ Module modSDRMemory6k
                 .Rows.Add("MinimizeOnStartup", False.ToString)
                 .Rows.Add("MinimizeScanWindow", False.ToString)
                 .Rows.Add("NumberOfFavoritesButtons", "20")
-                .Rows.Add("ScanThresholdMaximum", "110")
-                .Rows.Add("ScanThresholdMinimum", "16")
+                .Rows.Add("ScanThresholdMaximum", "-33")
+                .Rows.Add("ScanThresholdMinimum", "-127")
                 .Rows.Add("SetupWindowPosition", "0,0")
 
                 .AcceptChanges()
@@ -2036,7 +2036,7 @@ Module modSDRMemory6k
 
             ' Focus is switched before the pause, so the target window is in front while the radio
             ' applies the new settings.
-            TimeDelay(1000, True)
+            TimeDelay(1, True)
 
             'Center the panadapter if the slice is off screen
             If Not SliceIsOnScreen(SSDR.MySlice.Freq,

@@ -1,0 +1,54 @@
+Imports Flex.Smoothlake.FlexLib
+Imports SDRMemory6k
+
+Public Class StartTests
+
+    <Fact>
+    Public Sub StartCreatesTheDataFilesAndConnectsToTheRadio()
+        OnWindowThread(Sub()
+                           Dim Data As String = NewDataFolder()
+                           Dim Main = StartProgram(Data)
+                           Try
+                               Assert.True(File.Exists(Data & "SDRMemory6k_Setup.xml"))
+                               Assert.True(File.Exists(Data & "SDRMemory6k_Settings.xml"))
+                               Assert.True(File.Exists(Data & "SDRMemory6k_Memories.xml"))
+                               Pump()
+                               Assert.Equal("FLEX-6600 -- N0CALL", Main.tsGroups.Items("tstxtRadio").Text)
+                               Assert.Equal("A"c, SSDR.MySlice.Letter)
+                           Finally
+                               CloseProgram()
+                           End Try
+                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StartConvertsAnOlderMemoriesFileWithItsFavorites()
+        OnWindowThread(Sub()
+                           Dim Data As String = NewDataFolder()
+                           Dim Old As New DataSet("SDRMemory_Data")
+                           Dim Memories As DataTable = Old.Tables.Add("Memories")
+                           For Each Name In {"Index", "Owner", "Group", "Name", "Frequency", "Mode"}
+                               Memories.Columns.Add(Name)
+                           Next
+                           Memories.Rows.Add(5, "", "20m", "Net", 14.25, "USB")
+                           Memories.Rows.Add(6, "", "40m", "Rag", 7.1, "LSB")
+                           Dim Favorites As DataTable = Old.Tables.Add("Favorites")
+                           For Each Name In {"Button", "Label", "Memory"}
+                               Favorites.Columns.Add(Name)
+                           Next
+                           Favorites.Rows.Add(3, 7, 6)
+                           Old.WriteXml(Data & "SDRMemory6k_Memories.xml")
+
+                           StartProgram(Data)
+                           Try
+                               Dim Rag = dsMemories.Memories.Single(Function(m) m.Name = "Rag")
+                               Assert.Equal(3, Rag.FavoritesButton)
+                               Assert.Equal("7", Rag.FavoritesLabel)
+                               Assert.Equal(7.1, Rag.Frequency)
+                           Finally
+                               CloseProgram()
+                           End Try
+                       End Sub)
+    End Sub
+
+End Class
