@@ -1,8 +1,7 @@
 #!/bin/bash
 # Builds everything and runs all tests under Mono, on a virtual display when there is none.
-set -e
 cd "$(dirname "$0")"
-dotnet build SDRMemory6k.sln -v q -nologo
+dotnet build SDRMemory6k.sln -v q -nologo || exit 1
 if [ -z "$DISPLAY" ]; then
   Xvfb :98 -screen 0 1280x1024x24 >/dev/null 2>&1 &
   XVFB=$!
@@ -10,5 +9,11 @@ if [ -z "$DISPLAY" ]; then
   export DISPLAY=:98
   sleep 1
 fi
-RUNNER=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
-MONO_IOMAP=all mono "$RUNNER" tests/SDRMemory6k.Tests/bin/Debug/net48/SDRMemory6k.Tests.dll -parallel none -noshadow
+RUNNER=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
+MONO_IOMAP=all mono "$RUNNER" tests/SDRMemory6k.Tests/bin/Debug/net48/SDRMemory6k.Tests.dll -parallel none -noshadow | tee /tmp/SDRMemory6k-tests.log
+STATUS=${PIPESTATUS[0]}
+pkill -x SmartSDR
+# The closing line: passed and failed counts from the runner's summary.
+sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' /tmp/SDRMemory6k-tests.log |
+  while read total errors failed skipped; do echo "$((total - errors - failed - skipped)) passed, $((errors + failed)) failed"; done
+exit $STATUS
