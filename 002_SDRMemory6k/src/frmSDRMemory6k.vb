@@ -570,7 +570,6 @@ Public Class frmSDRMemory6k
       tstxtRadio.Name = "tstxtRadio"
       tstxtRadio.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
       tstxtRadio.Alignment = ToolStripItemAlignment.Left
-      tstxtRadio.AutoSize = False
       tstxtRadio.Size = New Size(144, 22)
       tstxtRadio.TextBoxTextAlign = HorizontalAlignment.Center
       tstxtRadio.ReadOnly = True
