@@ -847,6 +847,7 @@ Module modSDRMemory6k
                 .Rows.Add("MainWindowAlwaysOnTop", False.ToString)
                 ' Read back by StringToRectangle as X, Y, Width, Height.
                 .Rows.Add("MainWindowBounds", "0,0,720,170")
+                .Rows.Add("ManageMemoriesWindowPosition", "0,0")
                 .Rows.Add("MemoryScanGroup", "")
                 .Rows.Add("MemoryScanDelay", "0" & strDec & "5")
                 .Rows.Add("MemoryScanSlice", "RX1")
@@ -861,6 +862,8 @@ Module modSDRMemory6k
                 .Rows.Add("NumberOfFavoritesButtons", "20")
                 .Rows.Add("ScanThresholdMaximum", "-33")
                 .Rows.Add("ScanThresholdMinimum", "-127")
+                .Rows.Add("SetFocus", False.ToString)
+                .Rows.Add("SetFocusTarget", "")
                 .Rows.Add("SetupWindowPosition", "0,0")
 
                 .AcceptChanges()
