@@ -710,9 +710,22 @@ Public Class dlgManageMemories
         tmrManageMemories.Enabled = True
     End Sub
 
+    ''' <summary>
+    ''' Widths DisplayMemories padded the group and name to, kept so ShownMemory can rebuild a line.
+    ''' </summary>
+    Private mlMaxGrp As Integer
+    Private mlMaxName As Integer
+
+    ''' <summary>
+    ''' The memory shown on line I. lstMemories is sorted, so line I is not Memories(I).
+    ''' </summary>
+    Private Function ShownMemory(Memories As List(Of strucMemory), I As Integer) As strucMemory
+        Return Memories.First(Function(m) m.DisplayString(mlMaxGrp, mlMaxName) = lstMemories.Items(I))
+    End Function
+
     Private Sub DisplayMemories(Memories As List(Of strucMemory))
-        Dim mlMaxGrp As Integer = 0
-        Dim mlMaxName As Integer = 0
+        mlMaxGrp = 0
+        mlMaxName = 0
         Dim ml As New strucMemoryList
 
         lstMemories.Items.Clear()
@@ -1196,7 +1209,7 @@ Public Class dlgManageMemories
             For I = 0 To lstMemories.Items.Count - 1
                 If lstMemories.GetSelected(I) Then
                     Dim drNew As DataRow = dt.NewRow
-                    Dim drCopy As DataRow = DataRowFromMemory(FileMemories(I))
+                    Dim drCopy As DataRow = DataRowFromMemory(ShownMemory(FileMemories, I))
                     ' The row keeps the Index value NewRow assigned in the program table's schema
                     ' instead of the Index carried over from the file memory. Every other column
                     ' comes from the file memory.
@@ -1265,7 +1278,7 @@ Public Class dlgManageMemories
                     mem = New strucMemory
                     mem.Initialize(SSDR.MyRadio)
                     mem.Memory =
-                        SSDR.MyRadio.FindMemoryByIndex(RadioMemories(I).Memory.Index)
+                        SSDR.MyRadio.FindMemoryByIndex(ShownMemory(RadioMemories, I).Memory.Index)
                     drCopy = DataRowFromMemory(mem)
                     drNew = dt.NewRow
                     drCopy("Index") = drNew("Index")

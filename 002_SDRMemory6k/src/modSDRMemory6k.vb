@@ -1924,7 +1924,7 @@ Module modSDRMemory6k
             ' Format: GROUP:   NAME -- FREQ MHz MODE
             strBuffer = strListBoxItem
 
-            Values = Split(strBuffer, ":")
+            Values = Split(strBuffer, ":", 2)
             ml.Group = Trim(Values(0))
 
             strBuffer = Values(1)
