@@ -308,10 +308,11 @@ Public Class frmSDRMemory6k
 
   End Sub
 
-  Private Sub gridMemories_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles gridMemories.KeyPress
+  Private Sub gridMemories_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles gridMemories.KeyDown
 
-    ' Check for the ENTER/RETURN key...
-    If e.KeyChar = vbCr Then
+    ' Check for the ENTER/RETURN key. It is taken at KeyDown, before the grid moves the current
+    ' row down on Enter, so the memory selected is the highlighted one.
+    If e.KeyCode = Keys.Enter Then
 
       Dim dRow As DataRow = bsMemories(gridMemories.CurrentCellAddress.Y).Row
       SelectMemory(dRow, SSDR.ActiveSliceName)
@@ -319,6 +320,7 @@ Public Class frmSDRMemory6k
       ' Hide the main window if requested...
       If MinimizeOnSelect Then Me.WindowState = FormWindowState.Minimized
       e.Handled = True
+      e.SuppressKeyPress = True
 
     End If
 
@@ -611,6 +613,8 @@ Public Class frmSDRMemory6k
         Next
       End If
       DisplayActiveGroup()
+      ' The filter follows the chosen group, which falls back to ALL when its last memory is gone.
+      DisplayMemories()
       If Application.OpenForms.OfType(Of frmMemoryScan).Any Then frmMemoryScan.GroupsChanged()
 
       Return True

@@ -1533,6 +1533,7 @@ Module modSDRMemory6k
             mem.Memory = MyMemory
 
             'Populate strucMemrory with data from database
+            mem.RFPower = NoNull(dr.Item(DB_RF_POWER), GetType(Integer), 100)
             mem.ScanLockout = NoNull(dr.Item(DB_SCAN_LOCKOUT), GetType(Boolean), False)
             mem.PanadapterBandwidth = NoNull(dr.Item(DB_PANADAPTER_BW), GetType(Double), 0.0)
             mem.TXprofile = NoNull(dr.Item(DB_TX_PROFILE), GetType(String), "")
