@@ -108,11 +108,11 @@ Public Class SSDRlib
     End Property
 
     ''' <summary>
-    ''' The selected slice's signal level in dBm.
+    ''' The selected slice's signal level in dBm, read when asked, so it follows a slice just tuned.
     ''' </summary>
     Public ReadOnly Property SMeter As Single
         Get
-            If IsNothing(tmrSMeter) Then UpdateSMeter()
+            UpdateSMeter()
             Return propSMeter
         End Get
     End Property

@@ -219,7 +219,8 @@ Public Class frmFrequencyScan
             End While
 
             'Increment step size
-            f += udStepSize.Value / 1000
+            ' Kept on the 1 Hz grid, so repeated steps do not drift past the high limit.
+            f = Math.Round(f + udStepSize.Value / 1000, 6)
 
         End If
 

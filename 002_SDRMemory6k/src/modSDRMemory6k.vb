@@ -2069,8 +2069,9 @@ Module modSDRMemory6k
         ' cf = center frequency
         ' bw = bandwidth
 
-        Dim loFreq As Double = cf - bw / 2
-        Dim hiFreq As Double = cf + bw / 2
+        ' Rounded to 1 Hz, so an edge such as 14.2 + 0.1 (14.299999999999999) still equals 14.3.
+        Dim loFreq As Double = Math.Round(cf - bw / 2, 6)
+        Dim hiFreq As Double = Math.Round(cf + bw / 2, 6)
 
         Return f <= hiFreq And f >= loFreq
 

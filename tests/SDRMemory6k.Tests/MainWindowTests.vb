@@ -323,58 +323,6 @@ Public Class MainWindowTests
 End Class
 
 ''' <summary>
-''' Helpers of the main-window and edit-window tests.
-''' </summary>
-Friend Module MainWindowTestHelpers
-
-    Friend Function AddMemory(ds As dsSDRMemory6k, Group As String, Name As String, Frequency As Double, Mode As String) As dsSDRMemory6k.MemoriesRow
-        Dim m = ds.Memories.NewMemoriesRow
-        m.Group = Group
-        m.Name = Name
-        m.Frequency = Frequency
-        m.Mode = Mode
-        If Mode = "LSB" Then m.RXFilterLow = -2800 : m.RXFilterHigh = -100   ' the column defaults fit USB only
-        ds.Memories.AddMemoriesRow(m)
-        Return m
-    End Function
-
-    ''' <summary>
-    ''' Writes the memories file the program reads at its start.
-    ''' </summary>
-    Friend Sub WriteMemories(Data As String, ds As dsSDRMemory6k)
-        ds.AcceptChanges()
-        ds.WriteXml(Data & "SDRMemory6k_Memories.xml", XmlWriteMode.WriteSchema)
-    End Sub
-
-    ''' <summary>
-    ''' A mouse click on a grid row, raised as the grid raises it. There is no other way to click a
-    ''' cell from code.
-    ''' </summary>
-    Friend Sub ClickRow(Main As frmSDRMemory6k, Row As Integer, Button As MouseButtons)
-        RaiseGridEvent(Main.gridMemories, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(0, Row, 5, 5, New MouseEventArgs(Button, 1, 5, 5, 0)))
-    End Sub
-
-    Friend Sub RaiseGridEvent(Grid As DataGridView, Raiser As String, e As EventArgs)
-        GetType(DataGridView).GetMethod(Raiser, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType}, Nothing).Invoke(Grid, {e})
-    End Sub
-
-    ''' <summary>
-    ''' Runs Action on the form of that type as soon as it shows, as a user would act on a dialog.
-    ''' </summary>
-    Friend Sub WhenShown(Of T As Form)(Action As Action(Of T))
-        Dim Waiter As New Timer With {.Interval = 100}
-        AddHandler Waiter.Tick, Sub()
-                                    Dim Shown As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
-                                    If Shown Is Nothing Then Exit Sub
-                                    Waiter.Dispose()
-                                    Action(Shown)
-                                End Sub
-        Waiter.Start()
-    End Sub
-
-End Module
-
-''' <summary>
 ''' While in use, answers every message box that has an OK button and keeps its caption, so an
 ''' error box makes a test fail instead of blocking it.
 ''' </summary>

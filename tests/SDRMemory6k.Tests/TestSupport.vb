@@ -139,4 +139,89 @@ Friend Module TestSupport
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' Runs Script once on the first window of type T that shows, from a timer tick, so a test can
+    ''' work in a modal window that the next call opens. A script that fails closes the window, so
+    ''' the test goes on to fail instead of waiting on it.
+    ''' </summary>
+    Friend Sub WhenShown(Of T As Form)(Script As Action(Of T))
+        Dim Watcher As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler Watcher.Tick, Sub()
+                                     Dim Shown As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(frm) frm.Visible)
+                                     If Shown Is Nothing Then Exit Sub
+                                     Watcher.Dispose()
+                                     Try
+                                         Script(Shown)
+                                     Catch ex As Exception
+                                         Console.Error.WriteLine("Script in " & Shown.Name & " failed: " & ex.ToString)
+                                         Shown.Close()
+                                     End Try
+                                 End Sub
+        Watcher.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Chooses the named colour in the next colour picker and clicks its OK button.
+    ''' </summary>
+    Friend Sub PickColor(ColorName As String)
+        WhenShown(Of ColorPicker)(Sub(Picker)
+                                      Picker.Controls.OfType(Of ListBox).Single.SelectedItem = ColorName
+                                      Picker.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
+                                  End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Releases a mouse button over the control, as at the end of a click.
+    ''' </summary>
+    Friend Sub ReleaseMouse(Target As Control, Button As MouseButtons)
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+            Invoke(Target, {New MouseEventArgs(Button, 1, 5, 5, 0)})
+    End Sub
+
+    ''' <summary>
+    ''' Stores a memory in the program's memories, with a 100 to 2900 Hz receive filter.
+    ''' </summary>
+    Friend Sub AddMemory(Group As String, Name As String, Frequency As Double, Mode As String, Optional ScanLockout As Boolean = False)
+        dsMemories.Memories.AddMemoriesRow("", Group, Name, Frequency, Mode, 100, 1, 0, 0, "", 100, 0, 0, 100, 2900, False, 0, 2125S, 170,
+                                           -2040, 1500, ScanLockout, 0.2, "", "", -1, "", "WhiteSmoke", "Black")
+    End Sub
+
+    ''' <summary>
+    ''' The frequency of the radio's slice with that letter, in MHz.
+    ''' </summary>
+    Friend Function SliceFrequency(Letter As String) As Double
+        Return SSDR.MyRadio.SliceList.Single(Function(s) s.Letter = Letter).Freq
+    End Function
+
+    Friend Function AddMemory(ds As dsSDRMemory6k, Group As String, Name As String, Frequency As Double, Mode As String) As dsSDRMemory6k.MemoriesRow
+        Dim m = ds.Memories.NewMemoriesRow
+        m.Group = Group
+        m.Name = Name
+        m.Frequency = Frequency
+        m.Mode = Mode
+        If Mode = "LSB" Then m.RXFilterLow = -2800 : m.RXFilterHigh = -100   ' the column defaults fit USB only
+        ds.Memories.AddMemoriesRow(m)
+        Return m
+    End Function
+
+    ''' <summary>
+    ''' Writes the memories file the program reads at its start.
+    ''' </summary>
+    Friend Sub WriteMemories(Data As String, ds As dsSDRMemory6k)
+        ds.AcceptChanges()
+        ds.WriteXml(Data & "SDRMemory6k_Memories.xml", XmlWriteMode.WriteSchema)
+    End Sub
+
+    ''' <summary>
+    ''' A mouse click on a grid row, raised as the grid raises it. There is no other way to click a
+    ''' cell from code.
+    ''' </summary>
+    Friend Sub ClickRow(Main As frmSDRMemory6k, Row As Integer, Button As MouseButtons)
+        RaiseGridEvent(Main.gridMemories, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(0, Row, 5, 5, New MouseEventArgs(Button, 1, 5, 5, 0)))
+    End Sub
+
+    Friend Sub RaiseGridEvent(Grid As DataGridView, Raiser As String, e As EventArgs)
+        GetType(DataGridView).GetMethod(Raiser, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {e.GetType}, Nothing).Invoke(Grid, {e})
+    End Sub
+
 End Module
