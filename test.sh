@@ -10,9 +10,11 @@ if [ -z "$DISPLAY" ]; then
   sleep 1
 fi
 RUNNER=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
-MONO_IOMAP=all mono "$RUNNER" tests/SDRMemory6k.Tests/bin/Debug/net48/SDRMemory6k.Tests.dll -parallel none -noshadow | tee /tmp/SDRMemory6k-tests.log
-STATUS=${PIPESTATUS[0]}
+# Written to a file, not a pipe: the SmartSDR stand-in the tests start would hold a pipe open.
+MONO_IOMAP=all mono "$RUNNER" tests/SDRMemory6k.Tests/bin/Debug/net48/SDRMemory6k.Tests.dll -parallel none -noshadow > /tmp/SDRMemory6k-tests.log 2>&1
+STATUS=$?
 pkill -x SmartSDR
+cat /tmp/SDRMemory6k-tests.log
 # The closing line: passed and failed counts from the runner's summary.
 sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' /tmp/SDRMemory6k-tests.log |
   while read total errors failed skipped; do echo "$((total - errors - failed - skipped)) passed, $((errors + failed)) failed"; done
