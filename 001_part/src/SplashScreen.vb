@@ -26,31 +26,10 @@ Public Class SplashScreen
         Me.TopMost = AlwaysOnTop
         Me.ShowInTaskbar = ShowInTaskbar
 
-        Dim lblName As New Label
-        lblName.Font = New Font("Arial", 24.0!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
-        lblName.Text = ProgramName
-        lblName.TextAlign = ContentAlignment.MiddleCenter
-        lblName.SetBounds(10, 20, 400, 50)
-
-        Dim lblVersion As New Label
-        lblVersion.Font = New Font("Arial", 12.0!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
-        lblVersion.Text = Version
-        lblVersion.TextAlign = ContentAlignment.MiddleCenter
-        lblVersion.SetBounds(10, 75, 400, 25)
-
-        Dim lblDescription As New Label
-        lblDescription.Font = New Font("Arial", 10.0!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
-        lblDescription.Text = Description
-        lblDescription.TextAlign = ContentAlignment.MiddleCenter
-        lblDescription.SetBounds(10, 105, 400, 50)
-
-        Dim lblCopyright As New Label
-        lblCopyright.Font = New Font("Arial", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
-        lblCopyright.Text = Copyright
-        lblCopyright.TextAlign = ContentAlignment.MiddleCenter
-        lblCopyright.SetBounds(10, 165, 400, 20)
-
-        Me.Controls.AddRange({lblName, lblVersion, lblDescription, lblCopyright})
+        AddLabel(ProgramName, 24.0!, FontStyle.Bold, 20, 50)
+        AddLabel(Version, 12.0!, FontStyle.Regular, 75, 25)
+        AddLabel(Description, 10.0!, FontStyle.Regular, 105, 50)
+        AddLabel(Copyright, 8.25!, FontStyle.Regular, 165, 20)
 
         If Seconds > 0 Then
             tmrClose.Interval = Seconds * 1000
@@ -62,6 +41,18 @@ Public Class SplashScreen
         Me.Refresh()
         Application.DoEvents()
 
+    End Sub
+
+    ''' <summary>
+    ''' Adds one centred line of text across the window.
+    ''' </summary>
+    Private Sub AddLabel(ByVal LineText As String, ByVal FontSize As Single, ByVal Style As FontStyle, ByVal Top As Integer, ByVal Height As Integer)
+        Dim lbl As New Label
+        lbl.Font = New Font("Arial", FontSize, Style, GraphicsUnit.Point, CType(0, Byte))
+        lbl.Text = LineText
+        lbl.TextAlign = ContentAlignment.MiddleCenter
+        lbl.SetBounds(10, Top, 400, Height)
+        Me.Controls.Add(lbl)
     End Sub
 
     Private Sub tmrClose_Tick(sender As Object, e As EventArgs) Handles tmrClose.Tick
