@@ -429,14 +429,14 @@ Partial Class dlgManageMemories
         '
         'dlgImportFile
         '
-        Me.dlgImportFile.DefaultExt = """csv"""
-        Me.dlgImportFile.Filter = """SmartSDR Memory Files (*.csv)|*.csv|All files (*.*)|*.*"""
+        Me.dlgImportFile.DefaultExt = "csv"
+        Me.dlgImportFile.Filter = "SmartSDR Memory Files (*.csv)|*.csv|All files (*.*)|*.*"
         Me.dlgImportFile.Title = "Select File to Import Memories From"
         '
         'dlgExportFile
         '
-        Me.dlgExportFile.DefaultExt = """csv"""
-        Me.dlgExportFile.Filter = """SmartSDR Memory Files (*.csv)|*.csv|All files (*.*)|*.*"""
+        Me.dlgExportFile.DefaultExt = "csv"
+        Me.dlgExportFile.Filter = "SmartSDR Memory Files (*.csv)|*.csv|All files (*.*)|*.*"
         Me.dlgExportFile.Title = "Select File to Export Memories To"
         '
         'lblTitle

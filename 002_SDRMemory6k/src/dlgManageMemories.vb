@@ -1112,6 +1112,7 @@ Public Class dlgManageMemories
         pnlFile.Visible = True
         pnlTransferType.Visible = False
         pnlMemories.Visible = False
+        lblMemories.Text = "Select Memories to Import from File"
         btnExecute.Text = "Import Memories from File"
     End Sub
 

@@ -87,6 +87,8 @@ Public Class dlgSetupFavorite
                     ' apart.
                     cboMemory.Text = FormatMemoryText(MaxGroupLength, strGroupNr, strGroupName, dblGroupFreq)
                     txtLabel.Text = CStr(NoNull(rowsMemory(0)("FavoritesLabel"), GetType(System.String), ""))
+                    txtLabel.BackColor = Color.FromName(CStr(NoNull(rowsMemory(0)("FavoritesBackColor"), GetType(System.String), "WhiteSmoke")))
+                    txtLabel.ForeColor = Color.FromName(CStr(NoNull(rowsMemory(0)("FavoritesTextColor"), GetType(System.String), "Black")))
                 End If
             End If
 

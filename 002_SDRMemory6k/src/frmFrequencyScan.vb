@@ -33,15 +33,16 @@ Public Class frmFrequencyScan
         End If
         FrequencyScanStepSize = udStepSize.Value
         Dim errMsg As String = ""
-        If Not SaveXMLdata(SetupDataFile, dsSetup, errMsg) Then
-            MsgBox("Error saving setup data!" _
+        If Not SaveXMLdata(SettingsDataFile, dsSettings, errMsg) Then
+            MsgBox("Error saving settings data!" _
                              & vbCrLf & vbCrLf _
                              & errMsg, _
                              MsgBoxStyle.Critical, _
-                             "SETUP FILE ERROR!")
+                             "SETTINGS FILE ERROR!")
         End If
 
-        ScanType = enumScanType.ScanOff
+        ' A switch to the memory scan closes this window after ScanType names that scan.
+        If ScanType = enumScanType.FrequencyScan Then ScanType = enumScanType.ScanOff
     End Sub
 
     Private Sub frmFrequencyScan_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -79,6 +80,7 @@ Public Class frmFrequencyScan
 
         udScanDelay.Value = FrequencyScanDelay
         udScanSpeed.Value = FrequencyScanSpeed
+        udStepSize.Value = FrequencyScanStepSize
 
         '-----------------
         ' POPULATE SLICES
@@ -211,6 +213,7 @@ Public Class frmFrequencyScan
             ' Stays on this frequency while the meter reads above the threshold, waiting the delay
             ' between readings.
             While tbThreshold.Value < SSDR.SMeter
+                DisplaySignalLevel(CInt(SSDR.SMeter))
                 TimeDelay(udScanDelay.Value, True)
                 If SSDR.MySlice.Freq <> f Then
                     'user has manually changed frequency: stop scanning.
@@ -224,7 +227,8 @@ Public Class frmFrequencyScan
 
         End If
 
-        tmrScan.Enabled = True
+        ' The window may have closed while the tick waited; its scan then stays off.
+        tmrScan.Enabled = Not IsDisposed
 
     End Sub
 

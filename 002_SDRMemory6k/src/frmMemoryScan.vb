@@ -14,10 +14,11 @@ Public Class frmMemoryScan
         MemoryScanDelay = CSng(udScanDelay.Value)
         MemoryScanSpeed = CSng(udScanSpeed.Value)
         Dim ErrMsg As String = ""
-        If SaveXMLdata(SetupDataFile, dsSetup, ErrMsg) = False Then
-            MsgBox("Error saving setup data!" & vbNewLine & vbNewLine & ErrMsg, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "SETUP FILE ERROR!")
+        If SaveXMLdata(SettingsDataFile, dsSettings, ErrMsg) = False Then
+            MsgBox("Error saving settings data!" & vbNewLine & vbNewLine & ErrMsg, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "SETTINGS FILE ERROR!")
         End If
-        ScanType = enumScanType.ScanOff
+        ' A switch to the frequency scan closes this window after ScanType names that scan.
+        If ScanType = enumScanType.MemoryScan Then ScanType = enumScanType.ScanOff
     End Sub
 
     Private Sub frmMemoryScan_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -120,12 +121,13 @@ Public Class frmMemoryScan
                 SelectMemory(drScan(MemoryNr), CChar(ScanSlice), ErrMsg)
 
                 'Wait until the signal level drops
-                Do While tbThreshold.Value < SSDR.SMeter
+                Do While tbThreshold.Value < SignalLevel
                     TimeDelay(udScanDelay.Value, True)
                 Loop
             End If
         End If
-        tmrScan.Enabled = True
+        ' The window may have closed while the tick waited; its scan then stays off.
+        tmrScan.Enabled = Not IsDisposed
     End Sub
 
     Private Sub udScanDelay_ValueChanged(sender As Object, e As EventArgs) Handles udScanDelay.ValueChanged

@@ -57,6 +57,10 @@ Partial Class frmSDRMemory6k
     Me.tsMain.SuspendLayout()
     Me.SuspendLayout()
     '
+    'ToolTip1
+    '
+    Me.ToolTip1.ShowAlways = True
+    '
     'MemoryBindingSource
     '
     Me.MemoryBindingSource.DataMember = "Memory"

@@ -304,6 +304,8 @@ Public Class frmSDRMemory6k
     If e.ColumnIndex >= 0 And e.ColumnIndex < gridMemories.ColumnCount And
        e.RowIndex >= 0 And e.RowIndex < gridMemories.RowCount Then
       gridMemories.Rows(e.RowIndex).Cells(e.ColumnIndex).ToolTipText = GetToolTipText(e.RowIndex)
+      ' Mono's grid does not show a cell's ToolTipText, so there ToolTip1 shows it for the grid.
+      If Type.GetType("Mono.Runtime") IsNot Nothing Then ToolTip1.SetToolTip(gridMemories, gridMemories.Rows(e.RowIndex).Cells(e.ColumnIndex).ToolTipText)
     End If
 
   End Sub
@@ -466,6 +468,7 @@ Public Class frmSDRMemory6k
   Private Sub tsbtnManageMemories_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbtnManageMemories.Click
 
     dlgManageMemories.ShowDialog()
+    Call SetupGroupToolStrip()
 
   End Sub
 
@@ -573,12 +576,15 @@ Public Class frmSDRMemory6k
       tstxtRadio.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
       tstxtRadio.Alignment = ToolStripItemAlignment.Left
       tstxtRadio.Size = New Size(144, 22)
+      ' Mono lays out a box that starts empty 0 px wide unless its TextBox keeps this width.
+      tstxtRadio.TextBox.MinimumSize = tstxtRadio.Size
       tstxtRadio.TextBoxTextAlign = HorizontalAlignment.Center
       tstxtRadio.ReadOnly = True
       tstxtRadio.Text = ""
       tstxtRadio.ToolTipText = "Radio connection status."
       tsGroups.Items.Add(tstxtRadio)
-      AddHandler tstxtRadio.Click, AddressOf tstxtRadio_Click
+      ' The TextBox's Click, which Mono's ToolStripTextBox does not pass on as its own.
+      AddHandler tstxtRadio.TextBox.Click, AddressOf tstxtRadio_Click
       tsGroups.Items.Add(New ToolStripSeparator)
 
       ' GET THE EXISTING MEMORIES FROM THE DATAFILE...

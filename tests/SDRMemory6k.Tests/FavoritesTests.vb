@@ -31,6 +31,14 @@ Public Class FavoritesTests
                                Assert.Equal("Gold", Button.BackColor.Name)
                                Assert.Equal("Navy", Button.ForeColor.Name)
 
+                               ' Saved again unchanged, it keeps its colours.
+                               WhenShown(Of dlgSetupFavorite)(Sub(Setup) Setup.btnOkay.PerformClick())
+                               ReleaseMouse(Button, MouseButtons.Right)
+                               Pump()
+                               Button = Favorites.Controls("Btn3")
+                               Assert.Equal("Gold", Button.BackColor.Name)
+                               Assert.Equal("Navy", Button.ForeColor.Name)
+
                                ReleaseMouse(Button, MouseButtons.Left)
                                Assert.Equal(14.2345, SSDR.MySlice.Freq)
                                Assert.Equal("CW", SSDR.MySlice.DemodMode)

@@ -291,11 +291,11 @@ Public Class MainWindowTests
     End Function
 
     ''' <summary>
-    ''' The tooltip the grid sets on a row's first cell when the mouse enters it.
+    ''' The tooltip the grid shows for a row when the mouse enters its first cell.
     ''' </summary>
     Private Shared Function Tooltip(Main As frmSDRMemory6k, Row As Integer) As String
         RaiseGridEvent(Main.gridMemories, "OnCellMouseEnter", New DataGridViewCellEventArgs(0, Row))
-        Return Main.gridMemories.Rows(Row).Cells(0).ToolTipText
+        Return Main.ToolTip1.GetToolTip(Main.gridMemories)
     End Function
 
     Private Shared Function SavedSetting(Data As String, Name As String) As String

@@ -60,11 +60,13 @@ Public Class ManageMemoriesTests
                                InManageMemories(Main, Sub(dlg)
                                                           dlg.btnImportFromFile.PerformClick()
                                                           TypeFileName(dlg, Csv)
+                                                          Assert.Equal("Select Memories to Import from File", dlg.lblMemories.Text)
                                                           If TransferType = "Merge" Then dlg.btnMerge.PerformClick() Else dlg.btnReplace.PerformClick()
                                                           Execute(dlg, "Rag", "Rpt")
                                                       End Sub)
 
                                Assert.Equal(Expected, ProgramNames())
+                               Assert.Contains(Main.tsGroups.Items.Cast(Of ToolStripItem), Function(b) b.ToolTipText = "2m")
                            Finally
                                CloseProgram()
                            End Try

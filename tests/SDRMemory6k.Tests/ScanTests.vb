@@ -25,6 +25,22 @@ Public Class ScanTests
                                    Dim Start As Integer = Array.IndexOf(Cycle, Tuned(0))
                                    Assert.True(Start >= 0, "Tuned: " & String.Join(", ", Tuned))
                                    Assert.Equal(Cycle.Skip(Start).Take(Tuned.Count), Tuned)
+
+                                   ' Switching to the frequency scan while a memory is being tuned closes this
+                                   ' window, which tunes no more.
+                                   Dim Seen As Integer = Log.Steps.Count
+                                   Dim Switch As New System.Windows.Forms.Timer With {.Interval = 20}
+                                   AddHandler Switch.Tick, Sub()
+                                                               If Log.Steps.Count = Seen Then Exit Sub
+                                                               Switch.Dispose()
+                                                               Main.tsbtnFrequencyScan.PerformClick()
+                                                           End Sub
+                                   Switch.Start()
+                                   Pump(2)
+                                   Assert.True(Global.SDRMemory6k.My.MyProject.Forms.frmFrequencyScan.Visible)
+                                   Dim Count As Integer = Log.Steps.Count
+                                   Pump(2)
+                                   Assert.Equal(Count, Log.Steps.Count)
                                End Using
                            Finally
                                CloseProgram()
@@ -45,10 +61,11 @@ Public Class ScanTests
                                ' A carrier 1 kHz above memory B, inside its USB passband.
                                Environment.SetEnvironmentVariable(SIGNALS, "14.2636=-60")
 
-                               Using Log As New Tuning("A", SignalAt:=14.2626, ReleaseAfter:=3)
+                               Using Log As New Tuning("A", SignalAt:=14.2626, ReleaseAfter:=3, Bar:=Scan.pbSignalLevel)
                                    Scan.btnStartStop.PerformClick()
                                    Pump(6)
                                    Assert.True(Log.LongestStay(14.2626) >= 3, "Stayed " & Log.LongestStay(14.2626) & " s on the signal")
+                                   Assert.Equal(CInt(-60 - ScanThresholdMinimum), Log.LevelShown)
                                    ' The signal has gone, so the scan goes on.
                                    Dim Tuned As Integer = Log.Steps.Count
                                    Pump(2)
@@ -64,7 +81,8 @@ Public Class ScanTests
     <Fact>
     Public Sub FrequencyScanStepsFromTheLowToTheHighLimitOnTheChosenSliceAndWraps()
         OnWindowThread(Sub()
-                           Dim Main = StartProgram(NewDataFolder())
+                           Dim Data As String = NewDataFolder()
+                           Dim Main = StartProgram(Data)
                            Try
                                Dim Scan = OpenFrequencyScan(Main, "B", "7.200", "7.210", 2.5D)
                                Dim SliceA As Double = SliceFrequency("A")
@@ -75,6 +93,18 @@ Public Class ScanTests
                                    Assert.Equal({7.2, 7.2025, 7.205, 7.2075, 7.21, 7.2, 7.2025}, Log.Steps.Skip(1).Take(7))
                                End Using
                                Assert.Equal(SliceA, SliceFrequency("A"))
+
+                               ' Closed by the switch to the memory scan, it saves its settings and
+                               ' takes its step size back when it opens again.
+                               Main.tsbtnMemoryScan.PerformClick()
+                               Pump()
+                               Assert.True(Global.SDRMemory6k.My.MyProject.Forms.frmMemoryScan.Visible)
+                               Dim Saved As New DataSet
+                               Saved.ReadXml(Data & "SDRMemory6k_Settings.xml")
+                               Assert.Equal(2.5!, CSng(Saved.Tables("Settings").Select("SettingName = 'FrequencyScanStepSize'")(0)("SettingValue")))
+                               Main.tsbtnFrequencyScan.PerformClick()
+                               Pump()
+                               Assert.Equal(2.5D, Global.SDRMemory6k.My.MyProject.Forms.frmFrequencyScan.udStepSize.Value)
                            Finally
                                CloseProgram()
                            End Try
@@ -91,10 +121,11 @@ Public Class ScanTests
                                ' A carrier 1 kHz above 7.405 MHz, inside the slice's USB passband there.
                                Environment.SetEnvironmentVariable(SIGNALS, "7.406=-60")
 
-                               Using Log As New Tuning("B", SignalAt:=7.405, ReleaseAfter:=3)
+                               Using Log As New Tuning("B", SignalAt:=7.405, ReleaseAfter:=3, Bar:=Scan.pbSignalLevel)
                                    Scan.btnStartStop.PerformClick()
                                    Pump(5)
                                    Assert.True(Log.LongestStay(7.405) >= 3, "Stayed " & Log.LongestStay(7.405) & " s on the signal; tuned " & String.Join(", ", Log.Steps))
+                                   Assert.Equal(CInt(-60 - ScanThresholdMinimum), Log.LevelShown)
                                    Dim Tuned As Integer = Log.Steps.Count
                                    Pump(1)
                                    Assert.True(Log.Steps.Count > Tuned)
@@ -163,7 +194,7 @@ Public Class ScanTests
 
     ''' <summary>
     ''' Watches where a slice is tuned, every 20 ms, and takes the signal away once the slice has
-    ''' stayed ReleaseAfter seconds on SignalAt.
+    ''' stayed ReleaseAfter seconds on SignalAt; until then it reads the level that Bar shows there.
     ''' </summary>
     Private NotInheritable Class Tuning
         Implements IDisposable
@@ -175,13 +206,15 @@ Public Class ScanTests
         Private ReadOnly Stays As New Dictionary(Of Double, Double)
         Private ReadOnly Sampler As New System.Windows.Forms.Timer With {.Interval = 20}
         Private ReadOnly Since As Stopwatch = Stopwatch.StartNew
+        Friend LevelShown As Integer
 
-        Friend Sub New(Slice As String, Optional SignalAt As Double = 0, Optional ReleaseAfter As Double = 0)
+        Friend Sub New(Slice As String, Optional SignalAt As Double = 0, Optional ReleaseAfter As Double = 0, Optional Bar As ProgressBar = Nothing)
             Steps.Add(Math.Round(SliceFrequency(Slice), 6))
             AddHandler Sampler.Tick, Sub()
                                          Dim f As Double = Math.Round(SliceFrequency(Slice), 6)
                                          If f <> Steps.Last Then Steps.Add(f) : Since.Restart()
                                          Stays(f) = Math.Max(LongestStay(f), Since.Elapsed.TotalSeconds)
+                                         If f = SignalAt AndAlso Bar IsNot Nothing AndAlso Environment.GetEnvironmentVariable(SIGNALS) IsNot Nothing Then LevelShown = Bar.Value
                                          If f = SignalAt AndAlso Since.Elapsed.TotalSeconds >= ReleaseAfter Then Environment.SetEnvironmentVariable(SIGNALS, Nothing)
                                      End Sub
             Sampler.Start()

@@ -13,8 +13,18 @@ Public Class StartTests
                                Assert.True(File.Exists(Data & "SDRMemory6k_Settings.xml"))
                                Assert.True(File.Exists(Data & "SDRMemory6k_Memories.xml"))
                                Pump()
-                               Assert.Equal("FLEX-6600 -- N0CALL", Main.tsGroups.Items("tstxtRadio").Text)
+                               Dim Status = CType(Main.tsGroups.Items("tstxtRadio"), ToolStripTextBox)
+                               Assert.Equal("FLEX-6600 -- N0CALL", Status.Text)
+                               Assert.True(Status.Width > 0)
                                Assert.Equal("A"c, SSDR.MySlice.Letter)
+
+                               ' A click on the status box connects a radio that has gone.
+                               SSDR.MyRadio.Disconnect()
+                               Pump()
+                               Assert.Equal("Not Connected to Radio", Status.Text)
+                               GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Status.TextBox, {EventArgs.Empty})
+                               Pump()
+                               Assert.Equal("FLEX-6600 -- N0CALL", Status.Text)
                            Finally
                                CloseProgram()
                            End Try
