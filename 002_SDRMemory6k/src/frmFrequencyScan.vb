@@ -1,6 +1,6 @@
 Public Class frmFrequencyScan
 
-    Private IsFormLoad As Boolean
+    Private IsFormLoad As Boolean = True     'True until form Load has finished
     Private propScanActive As Boolean = False
     ''' <summary>
     ''' The start frequency comes from the saved low limit; the ScanActive setter moves it back to

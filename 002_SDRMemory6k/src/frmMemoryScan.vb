@@ -171,7 +171,7 @@ Public Class frmMemoryScan
 
 
     Private MemoryNr As Integer = 0
-    Private IsFormLoad As Boolean     'True = form Load is executing
+    Private IsFormLoad As Boolean = True     'True until form Load has finished
     Private ScanSlice As String = Nothing
 
     Private ReadOnly Property SignalLevel As Single

@@ -15,6 +15,7 @@ Public Class ScanTests
                                AddMemory("20m", "B", 14.2525, "USB")
                                AddMemory("40m", "Other", 7.1717, "LSB")
                                Dim Scan = OpenMemoryScan(Main, "20m")
+                               Scan.udScanDelay.Value = 0.8D
 
                                Using Log As New Tuning("A")
                                    Scan.btnStartStop.PerformClick()
@@ -42,6 +43,10 @@ Public Class ScanTests
                                    Pump(2)
                                    Assert.Equal(Count, Log.Steps.Count)
                                End Using
+                               ' A new window shows the delay that was set.
+                               Main.tsbtnMemoryScan.PerformClick()
+                               Pump()
+                               Assert.Equal(0.8D, Global.SDRMemory6k.My.MyProject.Forms.frmMemoryScan.udScanDelay.Value)
                            Finally
                                CloseProgram()
                            End Try
@@ -95,16 +100,18 @@ Public Class ScanTests
                                Assert.Equal(SliceA, SliceFrequency("A"))
 
                                ' Closed by the switch to the memory scan, it saves its settings and
-                               ' takes its step size back when it opens again.
+                               ' takes its step size and delay back when it opens again.
                                Main.tsbtnMemoryScan.PerformClick()
                                Pump()
                                Assert.True(Global.SDRMemory6k.My.MyProject.Forms.frmMemoryScan.Visible)
                                Dim Saved As New DataSet
                                Saved.ReadXml(Data & "SDRMemory6k_Settings.xml")
                                Assert.Equal(2.5!, CSng(Saved.Tables("Settings").Select("SettingName = 'FrequencyScanStepSize'")(0)("SettingValue")))
+                               Assert.Equal(0.1!, CSng(Saved.Tables("Settings").Select("SettingName = 'FrequencyScanDelay'")(0)("SettingValue")))
                                Main.tsbtnFrequencyScan.PerformClick()
                                Pump()
                                Assert.Equal(2.5D, Global.SDRMemory6k.My.MyProject.Forms.frmFrequencyScan.udStepSize.Value)
+                               Assert.Equal(0.1D, Global.SDRMemory6k.My.MyProject.Forms.frmFrequencyScan.udScanDelay.Value)
                            Finally
                                CloseProgram()
                            End Try
