@@ -116,9 +116,10 @@ Partial Public Class CustomMsgBox
         Create_frmMsgBox(hWnd)
 
         ' The dialog runs modally inside the constructor, so Result is already final when New
-        ' returns. Dispose releases this form, but Result is a plain field and stays readable
-        ' afterwards.
+        ' returns. Dispose releases the dialog form and this one, but Result is a plain field and
+        ' stays readable afterwards.
         Call frmMsgBox.ShowDialog()
+        Call frmMsgBox.Dispose()
         Call MyBase.Dispose()
 
     End Sub
@@ -167,6 +168,7 @@ Partial Public Class CustomMsgBox
         Create_frmMsgBox(hWnd)
 
         Call frmMsgBox.ShowDialog()
+        Call frmMsgBox.Dispose()
         Call MyBase.Dispose()
 
     End Sub

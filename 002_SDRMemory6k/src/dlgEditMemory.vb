@@ -695,7 +695,8 @@ Public Class dlgEditMemory
     End Sub
     Private Sub SetDefaultFilter(strMode As String)
         Dim Filter As strucFilter = GetDefaultFilter(strMode)
-        If Not IsNothing(Filter) Then
+        ' A mode without a default filter gives an empty structure, whose Name is Nothing.
+        If Not IsNothing(Filter.Name) Then
             udFilterLow.Value = Filter.LowCut
             udFilterHigh.Value = Filter.HighCut
         End If

@@ -113,8 +113,9 @@ Public Class dlgManageMemories
         Try
             Dim ErrMsg As String = ""
 
-            ' The export dialog opens in the folder used last.
+            ' The export and import dialogs open in the folder used last.
             dlgExportFile.InitialDirectory = LastImportExportPath
+            dlgImportFile.InitialDirectory = LastImportExportPath
 
             Select Case TransferAction
                 Case TransferActions.ExportToFile
@@ -865,7 +866,9 @@ Public Class dlgManageMemories
                         NoNull(dr(0)("FavoritesBackColor"), GetType(String), "WhiteSmoke"),
                         NoNull(dr(0)("FavoritesTextColor"), GetType(String), "Black")
                     })
-                    lstHeaders.Add(Join(fields.ToArray, ","))
+                    ' A value holding a comma or a quote is written in quotes, its quotes doubled,
+                    ' so it stays one column.
+                    lstHeaders.Add(Join(fields.Select(Function(v) If(v.Contains(",") Or v.Contains(""""), """" & v.Replace("""", """""") & """", v)).ToArray, ","))
 
                     ' DESELECT ITEM
                     lstMemories.SetSelected(I, False)

@@ -52,7 +52,7 @@ Public Class dlgSetup
             hsbScanThresholdMinimum.Value = hsbScanThresholdMinimum.Minimum
         Else : hsbScanThresholdMinimum.Value = ScanThresholdMinimum
         End If
-        lblScanThresholdMinimum.Text = dBmToSUnits(ScanThresholdMinimum)
+        lblScanThresholdMinimum.Text = dBmToSUnits(hsbScanThresholdMinimum.Value)
         Dim mx As Integer = ScanThresholdMaximum
 
         ' A stored maximum out of range puts the bar at -24, whichever side it falls on.
@@ -63,7 +63,7 @@ Public Class dlgSetup
         Else : hsbScanThresholdMaximum.Value = ScanThresholdMaximum
         End If
 
-        lblScanThresholdMaximum.Text = dBmToSUnits(ScanThresholdMaximum)
+        lblScanThresholdMaximum.Text = dBmToSUnits(hsbScanThresholdMaximum.Value)
         Me.Location = SetupWindowPosition
     End Sub
 

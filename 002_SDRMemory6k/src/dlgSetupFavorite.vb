@@ -75,7 +75,7 @@ Public Class dlgSetupFavorite
                     If rowsIndex.Length = 0 Then
                         cboMemory.SelectedIndex = 0
                         txtLabel.Text = ""
-                        Throw New ApplicationException(strFilter)
+                        Throw New ApplicationException("Memory " & CStr(intTemp) & " not found!")
                     End If
 
                     strGroupNr = CStr(NoNull(rowsIndex(0)("Group"), GetType(System.String), ""))
@@ -123,6 +123,7 @@ Public Class dlgSetupFavorite
         If ColorPicker.DialogResult = Windows.Forms.DialogResult.OK Then
             txtLabel.BackColor = ColorPicker.SelectedColor
         End If
+        ColorPicker.Dispose()
 
     End Sub
 
@@ -185,6 +186,7 @@ Public Class dlgSetupFavorite
         If ColorPicker.DialogResult = Windows.Forms.DialogResult.OK Then
             txtLabel.ForeColor = ColorPicker.SelectedColor
         End If
+        ColorPicker.Dispose()
 
     End Sub
 

@@ -134,7 +134,11 @@ Public Class frmFavorites
         '------------------------------------------------------------------------------------------------------------------------
 
         Try
-            ' Clear the form
+            ' Clear the form. The buttons of the last build are released; btnTemplate0 is only
+            ' removed, since its size still places the new buttons.
+            For Each OldButton As Control In Me.Controls.Cast(Of Control).Where(Function(c) c IsNot btnTemplate0).ToArray
+                OldButton.Dispose()
+            Next
             Me.Controls.Clear()
 
             ' Get the number of favorites button rows

@@ -211,8 +211,8 @@ Public Class frmFrequencyScan
             ' SELECT FREQ
             ScanFrequency(f)
             ' Stays on this frequency while the meter reads above the threshold, waiting the delay
-            ' between readings.
-            While tbThreshold.Value < SSDR.SMeter
+            ' between readings, until the scan is stopped or the window closes.
+            While ScanActive AndAlso Not IsDisposed AndAlso tbThreshold.Value < SSDR.SMeter
                 DisplaySignalLevel(CInt(SSDR.SMeter))
                 TimeDelay(udScanDelay.Value, True)
                 If SSDR.MySlice.Freq <> f Then

@@ -120,8 +120,8 @@ Public Class frmMemoryScan
                 ErrMsg = ""
                 SelectMemory(drScan(MemoryNr), CChar(ScanSlice), ErrMsg)
 
-                'Wait until the signal level drops
-                Do While tbThreshold.Value < SignalLevel
+                'Wait until the signal level drops, the scan is stopped or the window closes
+                Do While ScanActive AndAlso Not IsDisposed AndAlso tbThreshold.Value < SignalLevel
                     TimeDelay(udScanDelay.Value, True)
                 Loop
             End If

@@ -142,11 +142,10 @@ Public Class frmSDRMemory6k
         dsMem.ReadXml(MemoriesDataFile)
 
         ' A memories file with a Favorites table is in the layout that ConvertMemoriesDataFile
-        ' rewrites. If that fails, the file is deleted and an empty one is created below, so its
-        ' memories are lost.
+        ' rewrites. If that fails, the file is kept and the start ends with the reason.
         If dsMem.Tables.Contains("Favorites") Then
           If Not ConvertMemoriesDataFile(MemoriesDataFile, sb) Then
-            IO.File.Delete(MemoriesDataFile)
+            Throw New ApplicationException("Error converting memory data file!" & vbCrLf & vbCrLf & sb)
           End If
         End If
 
@@ -313,8 +312,9 @@ Public Class frmSDRMemory6k
   Private Sub gridMemories_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles gridMemories.KeyDown
 
     ' Check for the ENTER/RETURN key. It is taken at KeyDown, before the grid moves the current
-    ' row down on Enter, so the memory selected is the highlighted one.
-    If e.KeyCode = Keys.Enter Then
+    ' row down on Enter, so the memory selected is the highlighted one. With no current row (-1)
+    ' there is nothing to select.
+    If e.KeyCode = Keys.Enter AndAlso gridMemories.CurrentCellAddress.Y >= 0 Then
 
       Dim dRow As DataRow = bsMemories(gridMemories.CurrentCellAddress.Y).Row
       SelectMemory(dRow, SSDR.ActiveSliceName)
@@ -519,8 +519,9 @@ Public Class frmSDRMemory6k
 
   Private Sub tstxtRadio_Click(ByVal sender As Object, ByVal e As System.EventArgs)
     If IsNothing(SSDR.MyRadio) Then
-      ' With no radio object, a new SmartSDR object is made with the same arguments as at startup.
-      ' Otherwise the existing radio reconnects.
+      ' With no radio object, a new SmartSDR object is made with the same arguments as at startup,
+      ' after the old one and its timer are released. Otherwise the existing radio reconnects.
+      SSDR.Dispose()
       SSDR = New SSDRlib(MyInfo.Name, MyInfo.Version, My.Resources.ProgramLogo, "", AutoConnect, True, 17.0R)
     Else
       SSDR.MyRadio.Connect()

@@ -204,7 +204,7 @@ Module modSDRMemory6k
             Memory = New Memory(_Radio, 0)
             Memory.Owner = ""
             Memory.Group = ""
-            Memory.Freq = 14100
+            Memory.Freq = 14.1
             Memory.Name = ""
             Memory.Mode = "USB"
             Memory.Step = 50
@@ -1064,8 +1064,8 @@ Module modSDRMemory6k
 #Region " CREATE DATABASE FILES "
 
     ''' <summary>
-    ''' Builds the Modes, Filters and CTCSS tables with their fixed rows and saves them as the setup
-    ''' file. Any failure returns False with ErrMsg filled.
+    ''' Builds the Modes, Filters, Offsets and CTCSS tables with their fixed rows and saves them as
+    ''' the setup file. Any failure returns False with ErrMsg filled.
     ''' </summary>
     Friend Function CreateSetupDataFile(ByVal strFileName As String,
                                         Optional ByRef ErrMsg As String = "") As Boolean
@@ -1300,6 +1300,7 @@ Module modSDRMemory6k
             ds.DataSetName = "SDRMemory6k_Setup_Data"
             ds.Tables.Add(dt)
             ds.Tables.Add(tblFilters)
+            ds.Tables.Add(tblOffsets)
             ds.Tables.Add(tblCTCSS)
             ds.AcceptChanges()
 
@@ -1445,7 +1446,7 @@ Module modSDRMemory6k
                 If DataRowFound.Count > 0 Then
 
                     DataRowFound(0).Item(DB_FAV_BUTTON) = NoNull(Fav.Item("Button"), GetType(Integer), NEW_MEMORY)
-                    DataRowFound(0).Item(DB_FAV_LABEL) = NoNull(Fav.Item("Label"), GetType(Integer), NEW_MEMORY)
+                    DataRowFound(0).Item(DB_FAV_LABEL) = NoNull(Fav.Item("Label"), GetType(String), "")
                     DataRowFound(0).Item(DB_FAV_BACKCOLOR) = "WhiteSmoke"
                     DataRowFound(0).Item(DB_FAV_TEXTCOLOR) = "Black"
 
@@ -1727,8 +1728,11 @@ Module modSDRMemory6k
                 Memory = New strucMemory
                 Memory.Initialize(SSDR.MyRadio)
 
-                ' split line
-                FieldValues = Split(lines(l), ",")
+                ' split line; a quoted value may hold commas and doubled quotes, as ExportToFile
+                ' writes it
+                Using Parser As New FileIO.TextFieldParser(New StringReader(lines(l))) With {.Delimiters = {","}, .TrimWhiteSpace = False}
+                    FieldValues = If(Parser.ReadFields, {""})
+                End Using
 
                 ' One row with a different column count, including a blank line inside the file,
                 ' aborts the whole import. Memories then still holds the rows added before that

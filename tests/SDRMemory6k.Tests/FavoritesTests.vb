@@ -35,6 +35,8 @@ Public Class FavoritesTests
                                WhenShown(Of dlgSetupFavorite)(Sub(Setup) Setup.btnOkay.PerformClick())
                                ReleaseMouse(Button, MouseButtons.Right)
                                Pump()
+                               ' The button the rebuild replaced is released.
+                               Assert.True(Button.IsDisposed)
                                Button = Favorites.Controls("Btn3")
                                Assert.Equal("Gold", Button.BackColor.Name)
                                Assert.Equal("Navy", Button.ForeColor.Name)

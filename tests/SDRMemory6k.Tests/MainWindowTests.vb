@@ -139,6 +139,15 @@ Public Class MainWindowTests
                                End Using
                                Assert.Equal(7.15, SSDR.MyRadio.ActiveSlice.Freq)
                                Assert.Equal("LSB", SSDR.MyRadio.ActiveSlice.DemodMode)
+                               ' With no current row, Enter tunes nothing and throws nothing.
+                               Main.gridMemories.CurrentCell = Nothing
+                               Dim Thrown As Exception = Nothing
+                               Dim Catcher As Threading.ThreadExceptionEventHandler = Sub(o, ex) Thrown = ex.Exception
+                               AddHandler Application.ThreadException, Catcher
+                               PressKey(Main, "Return")
+                               RemoveHandler Application.ThreadException, Catcher
+                               Assert.Null(Thrown)
+                               Assert.Equal(7.15, SSDR.MyRadio.ActiveSlice.Freq)
                            Finally
                                CloseProgram()
                            End Try

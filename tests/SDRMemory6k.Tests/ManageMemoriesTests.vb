@@ -80,18 +80,23 @@ Public Class ManageMemoriesTests
                            Dim Main = StartProgram(Data)
                            Try
                                AddToProgram("2m", "Rpt", 146.94, "FM", FMTXOffsetDirection.Up, 0.6, FMToneMode.CTCSS_TX, "100.0")
+                               AddToProgram("70cm", "Club, ""North""", 439.0, "FM")
                                Dim Csv As String = Data & "repeater.csv"
                                InManageMemories(Main, Sub(dlg)
                                                           dlg.btnExportToFile.PerformClick()
                                                           dlg.txtFile.Text = Csv
-                                                          Execute(dlg, "Rpt")
+                                                          Execute(dlg, "Rpt", "Club, ""North""")
                                                           dlg.btnImportFromFile.PerformClick()
                                                           TypeFileName(dlg, Csv)
                                                           dlg.btnReplace.PerformClick()
-                                                          Execute(dlg, "Rpt")
+                                                          Execute(dlg, "Rpt", "Club, ""North""")
                                                       End Sub)
 
-                               Dim Rpt = dsMemories.Memories.Single
+                               ' A name with a comma and quotes keeps its columns.
+                               Dim Club = dsMemories.Memories.Single(Function(m) m.Group = "70cm")
+                               Assert.Equal("Club, ""North""", Club.Name)
+                               Assert.Equal(439.0, Club.Frequency)
+                               Dim Rpt = dsMemories.Memories.Single(Function(m) m.Name = "Rpt")
                                Assert.Equal(FMTXOffsetDirection.Up, CType(Rpt.OffsetDirection, FMTXOffsetDirection))
                                Assert.Equal(0.6, Rpt.RepeaterOffset)
                                Assert.Equal(FMToneMode.CTCSS_TX, CType(Rpt.ToneMode, FMToneMode))
@@ -194,13 +199,21 @@ Public Class ManageMemoriesTests
                                SSDR.MyRadio.MemoryList.Clear()
                                AddToRadio("20m", "Net", 14.25, "USB")
                                AddToRadio("40m", "Rag", 7.1, "LSB")
+                               ' The confirmation box is a plain Form, kept here to see it released.
+                               Dim Boxes As New List(Of Form)
+                               Dim Spy As New System.Windows.Forms.Timer With {.Interval = 20}
+                               AddHandler Spy.Tick, Sub() Boxes.AddRange(Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType Is GetType(Form) AndAlso Not Boxes.Contains(f)).ToArray)
+                               Spy.Start()
                                InManageMemories(Main, Sub(dlg)
                                                           dlg.btnDeleteFromRadio.PerformClick()
                                                           Answer("Yes")
                                                           Execute(dlg, "Rag")
                                                       End Sub)
+                               Spy.Dispose()
 
                                Assert.Equal("Net", RadioNames())
+                               Assert.NotEmpty(Boxes)
+                               Assert.All(Boxes, Sub(Box) Assert.True(Box.IsDisposed))
                            Finally
                                CloseProgram()
                            End Try

@@ -76,6 +76,11 @@ Public Class ScanTests
                                    Pump(2)
                                    Assert.True(Log.Steps.Count > Tuned)
                                End Using
+                               ' Stop ends a hold on a signal that stays.
+                               Environment.SetEnvironmentVariable(SIGNALS, "14.2636=-60")
+                               Using Log As New Tuning("A", SignalAt:=14.2626, ReleaseAfter:=8)
+                                   Assert.InRange(SecondsToStop(Log, 14.2626, 2.5, Scan.btnStartStop, Scan.tmrScan), 0, 1)
+                               End Using
                            Finally
                                Environment.SetEnvironmentVariable(SIGNALS, Nothing)
                                CloseProgram()
@@ -137,6 +142,11 @@ Public Class ScanTests
                                    Pump(1)
                                    Assert.True(Log.Steps.Count > Tuned)
                                End Using
+                               ' Stop ends a hold on a signal that stays.
+                               Environment.SetEnvironmentVariable(SIGNALS, "7.406=-60")
+                               Using Log As New Tuning("B", SignalAt:=7.405, ReleaseAfter:=8)
+                                   Assert.InRange(SecondsToStop(Log, 7.405, 1.5, Scan.btnStartStop, Scan.tmrScan), 0, 1)
+                               End Using
                            Finally
                                Environment.SetEnvironmentVariable(SIGNALS, Nothing)
                                CloseProgram()
@@ -197,6 +207,27 @@ Public Class ScanTests
         Scan.udScanSpeed.Value = 0.3D
         Pump(0.5)
         Return Scan
+    End Function
+
+    ''' <summary>
+    ''' Presses Stop once the slice has stayed Hold seconds on the held frequency At, and gives the
+    ''' seconds from then until the scan's tick has ended (its timer is off while a tick runs).
+    ''' </summary>
+    Private Shared Function SecondsToStop(Log As Tuning, At As Double, Hold As Double, StartStop As Button, ScanTimer As System.Windows.Forms.Timer) As Double
+        Dim Stopped As Stopwatch = Nothing
+        Dim Took As Double = -1
+        Dim Watcher As New System.Windows.Forms.Timer With {.Interval = 20}
+        AddHandler Watcher.Tick, Sub()
+                                     If Stopped Is Nothing Then
+                                         If Log.LongestStay(At) >= Hold Then StartStop.PerformClick() : Stopped = Stopwatch.StartNew
+                                     ElseIf ScanTimer.Enabled Then
+                                         Took = Stopped.Elapsed.TotalSeconds
+                                         Watcher.Dispose()
+                                     End If
+                                 End Sub
+        Watcher.Start()
+        Pump(9)
+        Return Took
     End Function
 
     ''' <summary>

@@ -47,6 +47,7 @@ Public Class StartTests
                                Favorites.Columns.Add(Name)
                            Next
                            Favorites.Rows.Add(3, 7, 6)
+                           Favorites.Rows.Add(4, Nothing, 5)
                            Old.WriteXml(Data & "SDRMemory6k_Memories.xml")
 
                            StartProgram(Data)
@@ -55,9 +56,30 @@ Public Class StartTests
                                Assert.Equal(3, Rag.FavoritesButton)
                                Assert.Equal("7", Rag.FavoritesLabel)
                                Assert.Equal(7.1, Rag.Frequency)
+                               ' A favourite without a label gets an empty one.
+                               Dim Net = dsMemories.Memories.Single(Function(m) m.Name = "Net")
+                               Assert.Equal(4, Net.FavoritesButton)
+                               Assert.Equal("", Net.FavoritesLabel)
                            Finally
                                CloseProgram()
                            End Try
+
+                           ' A file that cannot be converted (here without the Index column) is
+                           ' kept, and the start ends with the reason.
+                           Data = NewDataFolder()
+                           Memories.Columns.Remove("Index")
+                           Old.WriteXml(Data & "SDRMemory6k_Memories.xml")
+                           Using Boxes As New ErrorBoxes
+                               StartProgram(Data)
+                               Try
+                                   Assert.Equal({"FATAL STARTUP ERROR!"}, Boxes.Captions.Select(Function(c) c.Trim))
+                                   Dim Kept As New DataSet
+                                   Kept.ReadXml(Data & "SDRMemory6k_Memories.xml")
+                                   Assert.Equal(2, Kept.Tables("Memories").Rows.Count)
+                               Finally
+                                   CloseProgram()
+                               End Try
+                           End Using
                        End Sub)
     End Sub
 
