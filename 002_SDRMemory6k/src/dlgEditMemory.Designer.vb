@@ -47,7 +47,7 @@ Partial Class dlgEditMemory
         Me.cboCTCSS = New System.Windows.Forms.ComboBox()
         Me.txtOffset = New System.Windows.Forms.TextBox()
         Me.txtRTTYmark = New System.Windows.Forms.TextBox()
-        Me.tvtRTTYshift = New System.Windows.Forms.TextBox()
+        Me.txtRTTYshift = New System.Windows.Forms.TextBox()
         Me.txtDIGLoffset = New System.Windows.Forms.TextBox()
         Me.txtDIGUoffset = New System.Windows.Forms.TextBox()
         Me.cboTXprofile = New System.Windows.Forms.ComboBox()
@@ -388,15 +388,15 @@ Partial Class dlgEditMemory
         Me.txtRTTYmark.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.EditToolTip.SetToolTip(Me.txtRTTYmark, "Enter receive frequency in MHz.")
         '
-        'tvtRTTYshift
+        'txtRTTYshift
         '
-        Me.tvtRTTYshift.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.tvtRTTYshift.Location = New System.Drawing.Point(139, 88)
-        Me.tvtRTTYshift.Name = "tvtRTTYshift"
-        Me.tvtRTTYshift.Size = New System.Drawing.Size(44, 26)
-        Me.tvtRTTYshift.TabIndex = 41
-        Me.tvtRTTYshift.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.EditToolTip.SetToolTip(Me.tvtRTTYshift, "Enter receive frequency in MHz.")
+        Me.txtRTTYshift.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtRTTYshift.Location = New System.Drawing.Point(139, 88)
+        Me.txtRTTYshift.Name = "txtRTTYshift"
+        Me.txtRTTYshift.Size = New System.Drawing.Size(44, 26)
+        Me.txtRTTYshift.TabIndex = 41
+        Me.txtRTTYshift.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.EditToolTip.SetToolTip(Me.txtRTTYshift, "Enter receive frequency in MHz.")
         '
         'txtDIGLoffset
         '
@@ -793,7 +793,7 @@ Partial Class dlgEditMemory
         Me.grpRTTYsettings.Controls.Add(Me.lblHz1)
         Me.grpRTTYsettings.Controls.Add(Me.lblHz2)
         Me.grpRTTYsettings.Controls.Add(Me.lblRTTYshift)
-        Me.grpRTTYsettings.Controls.Add(Me.tvtRTTYshift)
+        Me.grpRTTYsettings.Controls.Add(Me.txtRTTYshift)
         Me.grpRTTYsettings.Controls.Add(Me.lblRTTYmark)
         Me.grpRTTYsettings.Controls.Add(Me.txtRTTYmark)
         Me.grpRTTYsettings.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -1069,7 +1069,7 @@ Partial Class dlgEditMemory
     Friend WithEvents lblHz1 As System.Windows.Forms.Label
     Friend WithEvents lblHz2 As System.Windows.Forms.Label
     Friend WithEvents lblRTTYshift As System.Windows.Forms.Label
-    Friend WithEvents tvtRTTYshift As System.Windows.Forms.TextBox
+    Friend WithEvents txtRTTYshift As System.Windows.Forms.TextBox
     Friend WithEvents lblRTTYmark As System.Windows.Forms.Label
     Friend WithEvents txtRTTYmark As System.Windows.Forms.TextBox
     Friend WithEvents grpDigitalSettings As System.Windows.Forms.GroupBox

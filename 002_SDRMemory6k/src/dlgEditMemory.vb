@@ -176,7 +176,7 @@ Public Class dlgEditMemory
             MsgBox(ErrMsg, MsgBoxStyle.Exclamation, "MEMORY SAVE ERROR!")
         End If
     End Sub
-    Private Sub btnScanLockoout_Click(sender As Object, e As EventArgs) Handles btnScanLockout.Click
+    Private Sub btnScanLockout_Click(sender As Object, e As EventArgs) Handles btnScanLockout.Click
         memEdit.ScanLockout = Not memEdit.ScanLockout
         If memEdit.ScanLockout Then
             btnScanLockout.Text = "X"

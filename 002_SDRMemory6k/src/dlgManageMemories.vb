@@ -41,13 +41,13 @@ Public Class dlgManageMemories
         Merge
     End Enum
 
-    Private Sub dlgSetup_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub dlgManageMemories_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' SAVE FORM STARTING POSITION
         ManageMemoriesWindowPosition = Me.Location
     End Sub
 
     'FORM LOAD ROUTINE
-    Private Sub dlgSetup_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgManageMemories_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' INITIALIZE FORM FEATURES
         txtFile.Text = ""
         lstGroups.Items.Clear()
@@ -226,7 +226,7 @@ Public Class dlgManageMemories
     End Sub
 
     ' DELETE FROM PROGRAM BUTTON CLICK EVENT HANDLER
-    Private Sub btnDeleteGroups_Click(sender As Object, e As EventArgs) Handles btnDeleteFromProgram.Click
+    Private Sub btnDeleteFromProgram_Click(sender As Object, e As EventArgs) Handles btnDeleteFromProgram.Click
         TransferAction = TransferActions.DeleteFromProgram
     End Sub
 
@@ -656,7 +656,7 @@ Public Class dlgManageMemories
                 Or MsgBoxStyle.Question, Nothing, 440, Me.Handle)
 
             If CustMsgBox.Result = MsgBoxResult.Yes Then
-                Dim TotalMemoriesProcessed As String = ""
+                Dim ErrMsg As String = ""
                 Dim TotalMemoriesSelected As Integer = lstMemories.SelectedItems.Count
 
                 ' Maximum is the selected count. Math.Min keeps Value from passing it, which
@@ -675,13 +675,11 @@ Public Class dlgManageMemories
                         ' show the new count.
                         pnlProgress.Refresh()
 
-                        ' TotalMemoriesProcessed holds error text from ParseListBoxItem and
-                        ' FindMemory, not a count.
-                        If Not ParseListBoxItem(lstMemories.Items(Index), ml, TotalMemoriesProcessed) Then Throw New ApplicationException(TotalMemoriesProcessed)
+                        If Not ParseListBoxItem(lstMemories.Items(Index), ml, ErrMsg) Then Throw New ApplicationException(ErrMsg)
 
                         ' A selected memory no longer found in the radio is skipped without an
                         ' error.
-                        If FindMemory(ml, mem, TotalMemoriesProcessed) Then
+                        If FindMemory(ml, mem, ErrMsg) Then
                             mem.Remove()
                         End If
 
@@ -772,13 +770,12 @@ Public Class dlgManageMemories
             Dim drNew() As DataRow = Nothing
             Dim fields As New List(Of String)
             Dim ml As New strucMemoryList
-            Dim strFields() As String
             Dim strCriteria As String = ""
 
             If lstMemories.SelectedItems.Count = 0 Then Throw New ApplicationException("You must select at least one memory to export!")
 
             ' ADD CSV FILE HEADERS
-            Dim lstHeaders As New List(Of String)
+            Dim CsvLines As New List(Of String)
 
             fields.Clear()
             fields.AddRange({"",
@@ -812,10 +809,10 @@ Public Class dlgManageMemories
                 "FAVORITES_BACKCOLOR",
                 "FAVORITES_TEXTCOLOR"}
             )
-            ' lstHeaders collects every output line, header first. The header's first column is
+            ' CsvLines collects every output line, header first. The header's first column is
             ' blank and each data line puts MEMORY there, giving 30 columns; the 29 named columns
             ' must stay in the same order as the values built below.
-            lstHeaders.Add(Join(fields.ToArray, ","))
+            CsvLines.Add(Join(fields.ToArray, ","))
 
             For I As Integer = 0 To lstMemories.Items.Count - 1
                 If lstMemories.GetSelected(I) Then
@@ -868,7 +865,7 @@ Public Class dlgManageMemories
                     })
                     ' A value holding a comma or a quote is written in quotes, its quotes doubled,
                     ' so it stays one column.
-                    lstHeaders.Add(Join(fields.Select(Function(v) If(v.Contains(",") Or v.Contains(""""), """" & v.Replace("""", """""") & """", v)).ToArray, ","))
+                    CsvLines.Add(Join(fields.Select(Function(v) If(v.Contains(",") Or v.Contains(""""), """" & v.Replace("""", """""") & """", v)).ToArray, ","))
 
                     ' DESELECT ITEM
                     lstMemories.SetSelected(I, False)
@@ -878,8 +875,7 @@ Public Class dlgManageMemories
             ' The file is written only after every selected memory was found. A missing memory
             ' throws above and leaves any existing file untouched.
             If File.Exists(txtFile.Text) Then File.Delete(txtFile.Text)
-            strFields = lstHeaders.ToArray
-            File.WriteAllLines(txtFile.Text, strFields)
+            File.WriteAllLines(txtFile.Text, CsvLines)
 
         Catch ex As Exception
             MsgText = "Error saving memories to file!" & vbCrLf & vbCrLf &

@@ -63,7 +63,7 @@ Partial Class dlgSetup
         Me.hsbScanThresholdMinimum = New System.Windows.Forms.HScrollBar()
         Me.lblScanThresholdMinimum = New System.Windows.Forms.Label()
         Me.pnlMinThresholdTitle = New System.Windows.Forms.Panel()
-        Me.lblMInThresholdTitle = New System.Windows.Forms.Label()
+        Me.lblMinThresholdTitle = New System.Windows.Forms.Label()
         Me.pnlThreshold = New System.Windows.Forms.Panel()
         Me.lblThreshold = New System.Windows.Forms.Label()
         Me.chkSetFocus = New System.Windows.Forms.CheckBox()
@@ -536,23 +536,23 @@ Partial Class dlgSetup
         'pnlMinThresholdTitle
         '
         Me.pnlMinThresholdTitle.BackColor = System.Drawing.Color.LightSteelBlue
-        Me.pnlMinThresholdTitle.Controls.Add(Me.lblMInThresholdTitle)
+        Me.pnlMinThresholdTitle.Controls.Add(Me.lblMinThresholdTitle)
         Me.pnlMinThresholdTitle.Dock = System.Windows.Forms.DockStyle.Top
         Me.pnlMinThresholdTitle.Location = New System.Drawing.Point(0, 0)
         Me.pnlMinThresholdTitle.Name = "pnlMinThresholdTitle"
         Me.pnlMinThresholdTitle.Size = New System.Drawing.Size(349, 29)
         Me.pnlMinThresholdTitle.TabIndex = 2
         '
-        'lblMInThresholdTitle
+        'lblMinThresholdTitle
         '
-        Me.lblMInThresholdTitle.AutoSize = True
-        Me.lblMInThresholdTitle.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblMInThresholdTitle.Location = New System.Drawing.Point(94, 5)
-        Me.lblMInThresholdTitle.Name = "lblMInThresholdTitle"
-        Me.lblMInThresholdTitle.Size = New System.Drawing.Size(160, 19)
-        Me.lblMInThresholdTitle.TabIndex = 0
-        Me.lblMInThresholdTitle.Text = "Minimum Threshold"
-        Me.lblMInThresholdTitle.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.lblMinThresholdTitle.AutoSize = True
+        Me.lblMinThresholdTitle.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblMinThresholdTitle.Location = New System.Drawing.Point(94, 5)
+        Me.lblMinThresholdTitle.Name = "lblMinThresholdTitle"
+        Me.lblMinThresholdTitle.Size = New System.Drawing.Size(160, 19)
+        Me.lblMinThresholdTitle.TabIndex = 0
+        Me.lblMinThresholdTitle.Text = "Minimum Threshold"
+        Me.lblMinThresholdTitle.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'pnlThreshold
         '
@@ -680,7 +680,7 @@ Partial Class dlgSetup
     Friend WithEvents pnlMinimumThreshold As Panel
     Friend WithEvents hsbScanThresholdMinimum As HScrollBar
     Friend WithEvents pnlMinThresholdTitle As Panel
-    Friend WithEvents lblMInThresholdTitle As Label
+    Friend WithEvents lblMinThresholdTitle As Label
     Friend WithEvents chkAutoConnect As CheckBox
     Friend WithEvents chkCanChangeTXpower As CheckBox
     Friend WithEvents txtSetFocus As TextBox

@@ -8,7 +8,6 @@ Public Class dlgSetupFavorite
 
     Private Sub dlgSetupFavorite_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Try
-            Dim strFilter As String
             Dim rowsMemories() As DataRow
             Dim intTemp As Integer
             Dim i As Integer
@@ -17,11 +16,9 @@ Public Class dlgSetupFavorite
             Dim strName() As String
             Dim rowsMemory() As DataRow
             Dim rowsIndex() As DataRow
-            Dim strGroupNr As String
-            Dim strGroupName As String
-            Dim dblGroupFreq As Double
-
-            strFilter = ""
+            Dim strMemoryGroup As String
+            Dim strMemoryName As String
+            Dim dblMemoryFreq As Double
 
             ' The combo items and MemNr are both filled from this one sorted array, which keeps
             ' their order in step.
@@ -78,14 +75,14 @@ Public Class dlgSetupFavorite
                         Throw New ApplicationException("Memory " & CStr(intTemp) & " not found!")
                     End If
 
-                    strGroupNr = CStr(NoNull(rowsIndex(0)("Group"), GetType(System.String), ""))
-                    strGroupName = CStr(NoNull(rowsIndex(0)("Name"), GetType(System.String), ""))
-                    dblGroupFreq = CDbl(NoNull(rowsIndex(0)("Frequency"), GetType(System.Double), 14100000.0))
+                    strMemoryGroup = CStr(NoNull(rowsIndex(0)("Group"), GetType(System.String), ""))
+                    strMemoryName = CStr(NoNull(rowsIndex(0)("Name"), GetType(System.String), ""))
+                    dblMemoryFreq = CDbl(NoNull(rowsIndex(0)("Frequency"), GetType(System.Double), 14100000.0))
 
                     ' This must use the same MaxGroupLength as the list so the text exactly
                     ' matches an item. If two memories format the same, the match cannot tell them
                     ' apart.
-                    cboMemory.Text = FormatMemoryText(MaxGroupLength, strGroupNr, strGroupName, dblGroupFreq)
+                    cboMemory.Text = FormatMemoryText(MaxGroupLength, strMemoryGroup, strMemoryName, dblMemoryFreq)
                     txtLabel.Text = CStr(NoNull(rowsMemory(0)("FavoritesLabel"), GetType(System.String), ""))
                     txtLabel.BackColor = Color.FromName(CStr(NoNull(rowsMemory(0)("FavoritesBackColor"), GetType(System.String), "WhiteSmoke")))
                     txtLabel.ForeColor = Color.FromName(CStr(NoNull(rowsMemory(0)("FavoritesTextColor"), GetType(System.String), "Black")))
@@ -129,7 +126,7 @@ Public Class dlgSetupFavorite
 
     Private Sub btnOkay_Click(sender As System.Object, e As EventArgs) Handles btnOkay.Click
         Try
-            Dim strFilter As String = ""
+            Dim ErrMsg As String = ""
             Dim dr() As DataRow
             Dim i As Integer
 
@@ -160,8 +157,8 @@ Public Class dlgSetupFavorite
 
             ' The changes are committed in memory before this call. If the save fails, they stay
             ' in dsMemories, and the dialog returns Abort.
-            If Not SaveXMLdata(MemoriesDataFile, dsMemories, strFilter) Then
-                Throw New ApplicationException(strFilter)
+            If Not SaveXMLdata(MemoriesDataFile, dsMemories, ErrMsg) Then
+                Throw New ApplicationException(ErrMsg)
             End If
 
             Me.DialogResult = System.Windows.Forms.DialogResult.OK

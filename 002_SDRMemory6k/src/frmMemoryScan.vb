@@ -22,7 +22,7 @@ Public Class frmMemoryScan
     End Sub
 
     Private Sub frmMemoryScan_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim ControlCollection() As String
+        Dim Slices() As String
         ' While this is True the change handlers leave the saved settings alone as the controls
         ' are filled.
         IsFormLoad = True
@@ -32,12 +32,12 @@ Public Class frmMemoryScan
         Text = "SDRMemory6k by FENVEVIK (v" & MyInfo.Version & ") -- Memory Scan"
         ScanActive = False
         cboSlice.Items.Clear()
-        ControlCollection = SSDR.ListOfSlices
-        For i As Integer = 0 To ControlCollection.Length - 1
+        Slices = SSDR.ListOfSlices
+        For i As Integer = 0 To Slices.Length - 1
             ' Keep only the first character, since SelectMemory takes the slice as a Char.
-            ControlCollection(i) = Strings.Left(ControlCollection(i), 1)
+            Slices(i) = Strings.Left(Slices(i), 1)
         Next
-        cboSlice.Items.AddRange(ControlCollection)
+        cboSlice.Items.AddRange(Slices)
         ' Raises SelectedIndexChanged, which sets ScanSlice before the timer starts.
         cboSlice.SelectedIndex = 0
         pbSignalLevel.Minimum = 0
