@@ -231,16 +231,15 @@ Partial Public Class CustomMsgBox
         MyHeight = lblMsg.Bottom + pnlButtons.Height
         frmMsgBox.ClientSize = New System.Drawing.Size(MyWidth, MyHeight)
 
-        ' The values 256 and 512 make the second or third button the default. They only fit button
-        ' sets with at least that many buttons.
+        ' DefaultButton2 and DefaultButton3 only fit button sets with at least that many buttons.
         Select Case (MyStyle And DEFAULT_MASK)
-            Case 0
+            Case vbDefaultButton1
                 frmMsgBox.AcceptButton = btn1
                 btn1.Select()
-            Case 256
+            Case vbDefaultButton2
                 frmMsgBox.AcceptButton = btn2
                 btn2.Select()
-            Case 512
+            Case vbDefaultButton3
                 frmMsgBox.AcceptButton = btn3
                 btn3.Select()
         End Select
@@ -368,14 +367,14 @@ Partial Public Class CustomMsgBox
 
         ' Create buttons based on what was passed in
         Select Case (MyStyle And BUTTONS_MASK)
-            Case 0 ' vbOKOnly
+            Case vbOKOnly
                 ' CreateButton always sets TabIndex to 0, so each caller sets the real tab order
                 ' afterwards.
                 btn1 = CreateButton("btnOkay", "Okay", ButtonPosition(1, 1), 0)
                 btn1.TabIndex = 0
                 btn1.TabStop = True
                 pnlButtons.Controls.Add(btn1)
-            Case 1 ' vbOkayCancel
+            Case vbOKCancel
                 btn1 = CreateButton("btnOkay", "Okay", ButtonPosition(2, 1), 0)
                 btn1.TabIndex = 0
                 btn1.TabStop = True
@@ -383,7 +382,7 @@ Partial Public Class CustomMsgBox
                 btn2.TabIndex = 1
                 btn2.TabStop = True
                 pnlButtons.Controls.AddRange({btn1, btn2})
-            Case 2 ' vbAbortRetryIgnore
+            Case vbAbortRetryIgnore
                 btn1 = CreateButton("btnAbort", "Abort", ButtonPosition(3, 1), 0)
                 btn1.TabIndex = 0
                 btn1.TabStop = True
@@ -394,7 +393,7 @@ Partial Public Class CustomMsgBox
                 btn3.TabIndex = 2
                 btn3.TabStop = True
                 pnlButtons.Controls.AddRange({btn1, btn2, btn3})
-            Case 3 ' vbYesNoCancel
+            Case vbYesNoCancel
                 btn1 = CreateButton("btnYes", "Yes", ButtonPosition(3, 1), 0)
                 btn1.TabIndex = 0
                 btn1.TabStop = True
@@ -405,7 +404,7 @@ Partial Public Class CustomMsgBox
                 btn3.TabIndex = 2
                 btn3.TabStop = True
                 pnlButtons.Controls.AddRange({btn1, btn2, btn3})
-            Case 4 ' vbYesNo
+            Case vbYesNo
                 btn1 = CreateButton("btnYes", "Yes", ButtonPosition(2, 1), 0)
                 btn1.TabIndex = 0
                 btn1.TabStop = True
@@ -413,7 +412,7 @@ Partial Public Class CustomMsgBox
                 btn2.TabIndex = 1
                 btn2.TabStop = True
                 pnlButtons.Controls.AddRange({btn1, btn2})
-            Case 5 ' vbRetryCancel
+            Case vbRetryCancel
                 btn1 = CreateButton("btnRetry", "Retry", ButtonPosition(2, 1), 0)
                 btn1.TabIndex = 0
                 btn1.TabStop = True

@@ -48,7 +48,7 @@ Public Class dlgEditMemory
             memEdit.Initialize(SSDR.MyRadio)
 
             ' Delete is offered only for an existing memory.
-            If EditRec = -1 Then
+            If EditRec = NEW_MEMORY Then
                 Me.Text = "SDRMemory6k -- Add New Memory"
                 btnDelete.Visible = False
             Else
@@ -116,7 +116,7 @@ Public Class dlgEditMemory
         Try
             Dim ErrMsg As String = ""
 
-            If EditRec <> -1 Then
+            If EditRec <> NEW_MEMORY Then
                 If MsgBox("Are you certain that you want to delete this memory?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "CONFIRM DELETE") = MsgBoxResult.Yes Then
                     Dim Data() As DataRow = dsMemories.Tables("Memories").Select("Index=" & EditRec)
                     If Data.Length > 0 Then
@@ -299,9 +299,9 @@ Public Class dlgEditMemory
         End If
     End Sub
     ''' <summary>
-    ''' -1 means a new memory. Any other value is the Index column of a Memories row.
+    ''' NEW_MEMORY means a new memory. Any other value is the Index column of a Memories row.
     ''' </summary>
-    Friend Property EditRec As Integer = -1
+    Friend Property EditRec As Integer = NEW_MEMORY
 
     Private Property SelectedMode As String 'READ/WRITE
         Get
@@ -474,7 +474,7 @@ Public Class dlgEditMemory
 
         Try
             mem.Initialize(SSDR.MyRadio)
-            If Index = -1 Then
+            If Index = NEW_MEMORY Then
                 mem = GetMemoryFromRadioState()
                 ' mem is memEdit here, so the setter sees an unchanged mode and keeps the radio's
                 ' filter.
@@ -535,10 +535,10 @@ Public Class dlgEditMemory
     Private Function SaveMemory(RecNr As Integer, Optional ByRef ErrMsg As String = "") As Boolean
         Try
             Dim Data() As DataRow
-            ' -1 builds a new row, which is added to the table only at the end. Otherwise the row
+            ' NEW_MEMORY builds a new row, which is added to the table only at the end. Otherwise the row
             ' with that Index is edited in place. An index with no row leaves Data empty, so
             ' Data(0) throws and an error message is returned.
-            If RecNr = -1 Then
+            If RecNr = NEW_MEMORY Then
                 ReDim Data(0)
                 Data(0) = dsMemories.Tables("Memories").NewRow
             Else
@@ -577,7 +577,7 @@ Public Class dlgEditMemory
             Data(0)("MicProfile") = memEdit.MicProfile
 
             ' This is the RecNr that btnSave passes in; only a new row is added to the table.
-            If EditRec = -1 Then
+            If EditRec = NEW_MEMORY Then
                 dsMemories.Tables("Memories").Rows.Add(Data(0))
             End If
             ' Changes are accepted before the data set is written, so the file holds the committed

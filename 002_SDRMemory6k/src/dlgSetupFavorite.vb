@@ -61,8 +61,8 @@ Public Class dlgSetupFavorite
                 cboMemory.SelectedIndex = 0
                 txtLabel.Text = ""
             Else
-                intTemp = CInt(NoNull(rowsMemory(0)("Index"), GetType(System.Int32), -1))
-                If intTemp = -1 Then
+                intTemp = CInt(NoNull(rowsMemory(0)("Index"), GetType(System.Int32), NEW_MEMORY))
+                If intTemp = NEW_MEMORY Then
                     cboMemory.SelectedIndex = 0
                     txtLabel.Text = ""
                 Else
@@ -136,7 +136,7 @@ Public Class dlgSetupFavorite
 
             If dr.Length > 0 Then
                 For i = 0 To dr.Length - 1
-                    dr(i)("FavoritesButton") = -1
+                    dr(i)("FavoritesButton") = NEW_MEMORY
                     dr(i)("FavoritesLabel") = ""
                     dr(i)("FavoritesBackColor") = ParseColorName(Color.WhiteSmoke)
                     dr(i)("FavoritesTextColor") = ParseColorName(Color.Black)

@@ -206,8 +206,7 @@ Public Class frmMemoryScan
             End If
 
             Dim MemoryFilter As String = ""
-            ' Must match the text added in PopulateScanGroups.
-            If MemoryScanGroup = "-- All Groups --" Then
+            If MemoryScanGroup = ALL_GROUPS Then
                 MemoryFilter = "ScanLockout = False"
             Else
                 ' Doubling the quotes escapes them for the filter, so O'Brien becomes 'O''Brien'.
@@ -224,7 +223,7 @@ Public Class frmMemoryScan
 
     Private Sub PopulateScanGroups()
         cboScanGroup.Items.Clear()
-        cboScanGroup.Items.Add("-- All Groups --")
+        cboScanGroup.Items.Add(ALL_GROUPS)
 
         Dim mymemories As New List(Of strucMemory)
         Dim ErrMsg As String = ""

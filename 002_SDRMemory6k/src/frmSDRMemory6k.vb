@@ -281,7 +281,7 @@ Public Class frmSDRMemory6k
         ' A right click on the column header opens the editor on a new record, the same as the Add
         ' button.
         If e.RowIndex < 0 Then
-          dlgEditMemory.EditRec = -1
+          dlgEditMemory.EditRec = NEW_MEMORY
         Else
           RowView = bsMemories(e.RowIndex)
           ' The memory's Index column is passed rather than the grid position, since the position
@@ -400,7 +400,7 @@ Public Class frmSDRMemory6k
 
   Private Sub tsbtnAddMemory_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbtnAddMemory.Click
 
-    dlgEditMemory.EditRec = -1             ' Flag that this is a new record
+    dlgEditMemory.EditRec = NEW_MEMORY     ' Flag that this is a new record
     dlgEditMemory.ShowDialog()
     Call SetupGroupToolStrip()
 
@@ -410,7 +410,7 @@ Public Class frmSDRMemory6k
     Set(ByVal Value As Integer)
       If Not IsNothing(tsbtnGroup) Then
         ' The group name is read from ToolTipText, not Text, because Text is cut to 10 characters.
-        ' Index 0 yields "-- All Groups --", which DisplayMemories treats as no filter.
+        ' Index 0 yields ALL_GROUPS, which DisplayMemories treats as no filter.
         ActiveGroup = tsbtnGroup(Value).ToolTipText
         For i = 0 To tsbtnGroup.Length - 1
           If Value = i Then
@@ -601,7 +601,7 @@ Public Class frmSDRMemory6k
       tsbtnGroup(0).Name = "tsbtn0"
       tsbtnGroup(0).DisplayStyle = ToolStripItemDisplayStyle.Text
       tsbtnGroup(0).Text = "ALL"
-      tsbtnGroup(0).ToolTipText = "-- All Groups --"
+      tsbtnGroup(0).ToolTipText = ALL_GROUPS
       tsGroups.Items.Add(tsbtnGroup(0))
       AddHandler tsbtnGroup(0).Click, AddressOf tsbtnGroup_Click
 
@@ -663,7 +663,7 @@ Public Class frmSDRMemory6k
     If ActiveGroup = "" Then
       ' An empty ActiveGroup also shows every memory.
       bsMemories.Filter = Nothing
-    ElseIf ActiveGroup = "-- All Groups --" Then
+    ElseIf ActiveGroup = ALL_GROUPS Then
       bsMemories.Filter = Nothing
     Else
       ' Single quotes are doubled for the DataColumn filter syntax, so a group named Ham's becomes

@@ -6,7 +6,8 @@ Imports CustomMsgBox
 Module modSDRMemory6k
 
     ''' <summary>
-    ''' Used both as "no favourites button" and as the fallback index when a stored value is null.
+    ''' The record number of a memory not yet added, "no favourites button", and the fallback index
+    ''' when a stored value is null.
     ''' </summary>
     Friend Const NEW_MEMORY As Integer = -1
 
