@@ -440,7 +440,6 @@ Partial Public Class CustomMsgBox
 
     Private Function ButtonPosition(NrBtns As Integer, BtnNr As Integer) As Point
         Dim left As Integer
-        Dim top As Integer
         Dim mid As Integer
 
         ' Positions are relative to pnlButtons, which spans the full client width MyWidth, so mid

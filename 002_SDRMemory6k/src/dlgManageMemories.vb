@@ -310,9 +310,6 @@ Public Class dlgManageMemories
     ''' </summary>
     Private Sub tmrManageMemories_Tick(sender As Object, e As EventArgs) Handles tmrManageMemories.Tick
         tmrManageMemories.Enabled = False
-        Dim strErrMsg As String = ""
-        Dim arrGroups As New List(Of String)
-        Dim arrMemories As New List(Of strucMemory)
         Dim MemorySelected As Boolean = lstMemories.SelectedItems.Count > 0
         Dim FileSpecified As Boolean = txtFile.TextLength > 0
 
@@ -767,7 +764,6 @@ Public Class dlgManageMemories
         Try
             Dim ErrMsg As String = ""
             Dim dr() As DataRow = Nothing
-            Dim drNew() As DataRow = Nothing
             Dim fields As New List(Of String)
             Dim ml As New strucMemoryList
             Dim strCriteria As String = ""
@@ -1271,7 +1267,6 @@ Public Class dlgManageMemories
             Dim drNew As DataRow
             Dim drCopy As DataRow
             Dim mem As strucMemory
-            Dim Index As Integer = -1
 
             For I = 0 To lstMemories.Items.Count - 1
                 If lstMemories.GetSelected(I) Then
@@ -1322,8 +1317,6 @@ Public Class dlgManageMemories
     ''' </summary>
     Private Function MemoryFromDataRow(dr As DataRow, ByRef mem As MemoryData, Optional ByRef ErrMsg As String = "") As Boolean
         Try
-            Dim strFld As String = ""
-
             For Each fld As Object In dr.ItemArray
                 ' CHECK FOR NULL VALUE
                 If IsDBNull(fld) Then fld = ""

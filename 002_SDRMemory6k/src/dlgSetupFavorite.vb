@@ -222,7 +222,6 @@ Public Class dlgSetupFavorite
         '			dblFreq		frequency in megahertz
         '*************************************************************************************
         Dim strFreq As String
-        Dim strReturn As String
 
         ' Pads or cuts the group to MaxLength, so columns line up in the fixed-width font. With
         ' MaxLength 5, "HF" becomes "HF   ".
@@ -239,9 +238,7 @@ Public Class dlgSetupFavorite
                 strFreq = Format(dblFreq, "000.000000") & " MHz"
         End Select
 
-        strReturn = strGroup & " -- " & strFreq & " -- " & strName
-
-        Return strReturn
+        Return strGroup & " -- " & strFreq & " -- " & strName
 
     End Function
 

@@ -12,7 +12,6 @@ Public Class frmFavorites
     ''' </summary>
     Private Sub frmFavorites_Activated(sender As Object, e As EventArgs) Handles Me.Activated
 
-        Const FormName As String = "frmFavorites_Activated"
         Dim errmsg As String = ""
 
         ' Format the memory select button array

@@ -163,8 +163,6 @@ Public Class frmFrequencyScan
     Private Sub tmrScan_Tick(sender As Object, e As EventArgs) _
         Handles tmrScan.Tick
 
-        Dim cmd As String
-
         ' The timer is off for the whole tick, because the hold loop below can wait for a long
         ' time and must not overlap the next tick.
         tmrScan.Enabled = False
@@ -177,7 +175,6 @@ Public Class frmFrequencyScan
 
         btnStartStop.Enabled = LimitsOK
 
-        cmd = txtLowLimit.Text
         ' An emptied box is set to "0.0", which reads as not positive and also fires TextChanged,
         ' stopping the scan.
         If txtLowLimit.Text = "" Then txtLowLimit.Text = "0.0"

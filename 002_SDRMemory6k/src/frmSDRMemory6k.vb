@@ -76,7 +76,6 @@ Public Class frmSDRMemory6k
                                       MyInfo.Author,
                                       MyInfo.Website, True, True)
 
-      Dim ErrMsg As String = ""
       If Not CheckForNewVersion(sb) Then MsgBox(sb, MsgBoxStyle.Exclamation, "ERROR CHECKING FOR UPDATES!")
 
       ' Make sure SmartSDR is running before proceeding...
@@ -505,7 +504,6 @@ Public Class frmSDRMemory6k
   Private Sub tsbtnSetup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbtnSetup.Click
 
     dlgSetup.ShowDialog()
-    Dim ErrMsg As String = ""
     If DisplayFavorites Then
       frmFavorites.Show()
       frmFavorites.FormatDisplay()
@@ -544,11 +542,8 @@ Public Class frmSDRMemory6k
       If Not IsDBNull(rw("Name")) Then ToolTipstring = ToolTipstring & "Description:  " & rw("Name") & vbCrLf
       ' The frequency is shown to six decimals in MHz, so 14.074 shows as "14.074000 MHz".
       If Not IsDBNull(rw("Frequency")) Then ToolTipstring = ToolTipstring & "RX Frequency:  " & Format(rw("Frequency"), "0.000000") & " MHz" & vbCrLf
-      Dim ModeIndex As Byte
       Dim Mode As String = ""
-      If IsDBNull(rw("Mode")) Then
-        ModeIndex = 255
-      Else
+      If Not IsDBNull(rw("Mode")) Then
         Mode = rw("Mode")
         ToolTipstring = ToolTipstring & "Mode:  " & Mode & vbCrLf
       End If
@@ -714,7 +709,6 @@ Public Class frmSDRMemory6k
   Private Sub SetupMainToolstrip()
 
     Try
-      Dim ErrMsg As String = ""
       tsMain.Items.Clear()
       tsMain.Stretch = True
 

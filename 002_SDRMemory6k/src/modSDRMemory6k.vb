@@ -707,9 +707,7 @@ Module modSDRMemory6k
     ''' </summary>
     Friend Property ScanThresholdMaximum As Integer
         Get
-            Dim iVal As Integer = Val(SettingValue("ScanThresholdMaximum"))
-
-            Return iVal
+            Return Val(SettingValue("ScanThresholdMaximum"))
 
         End Get
         Set(value As Integer)
@@ -722,9 +720,7 @@ Module modSDRMemory6k
 
     Friend Property ScanThresholdMinimum As Integer
         Get
-            Dim iVal As Integer = Val(SettingValue("ScanThresholdMinimum"))
-
-            Return iVal
+            Return Val(SettingValue("ScanThresholdMinimum"))
 
         End Get
         Set(value As Integer)
@@ -909,9 +905,7 @@ Module modSDRMemory6k
 
             If Not String.IsNullOrEmpty(_name) Then
 
-                Dim C() As Process = Process.GetProcesses()
-
-                For Each p In C
+                For Each p In Process.GetProcesses()
                     If p.ProcessName.Contains(_name) Then
                         Return p.MainWindowHandle
                     End If
@@ -1500,7 +1494,6 @@ Module modSDRMemory6k
             mem.RTTYMark = NoNull(dr.Item(DB_RTTY_MARK), GetType(Integer), 0)
             mem.RTTYShift = NoNull(dr.Item(DB_RTTY_SHIFT), GetType(Integer), 0)
             mem.DIGLOffset = NoNull(dr.Item(DB_DIGL_OFFSET), GetType(Integer), 0)
-            mem.DIGUOffset = NoNull(dr.Item(DB_DIGU_OFFSET), GetType(Integer), 0)
             mem.DIGUOffset = NoNull(dr.Item(DB_DIGU_OFFSET), GetType(Integer), 0)
 
             Return True
