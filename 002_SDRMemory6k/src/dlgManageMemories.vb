@@ -735,21 +735,21 @@ Public Class dlgManageMemories
             pnlMemories.Enabled = False
         Else
             ' GET MAX WIDTHS OF GROUP AND NAME FIELDS WITH MEMORY LIST
-            For Each mem3 As strucMemory In Memories
+            For Each mem As strucMemory In Memories
                 ' The widest group and name lengths are passed to GetString. For example, groups
                 ' HF and VHF-FM give mlMaxGrp 6.
-                mlMaxGrp = Math.Max(mem3.Memory.Group.Length, mlMaxGrp)
-                mlMaxName = Math.Max(mem3.Memory.Name.Length, mlMaxName)
+                mlMaxGrp = Math.Max(mem.Memory.Group.Length, mlMaxGrp)
+                mlMaxName = Math.Max(mem.Memory.Name.Length, mlMaxName)
             Next
 
-            For Each mem1 As strucMemory In Memories
+            For Each mem As strucMemory In Memories
                 ' Items.Contains matches exactly, so groups that differ only in case are listed
                 ' twice.
-                If Not lstGroups.Items.Contains(mem1.Memory.Group) Then
-                    lstGroups.Items.Add(mem1.Memory.Group)
+                If Not lstGroups.Items.Contains(mem.Memory.Group) Then
+                    lstGroups.Items.Add(mem.Memory.Group)
                 End If
 
-                ml.Populate(mem1.Memory)
+                ml.Populate(mem.Memory)
                 lstMemories.Items.Add(ml.GetString(mlMaxGrp, mlMaxName))
             Next
 

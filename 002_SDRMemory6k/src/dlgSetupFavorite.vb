@@ -67,12 +67,12 @@ Public Class dlgSetupFavorite
                     txtLabel.Text = ""
                 Else
 
-                    rowsIndex = dsMemories.Tables("Memories").Select("Index=" & CStr(intTemp))
+                    rowsIndex = dsMemories.Tables("Memories").Select("Index=" & intTemp)
 
                     If rowsIndex.Length = 0 Then
                         cboMemory.SelectedIndex = 0
                         txtLabel.Text = ""
-                        Throw New ApplicationException("Memory " & CStr(intTemp) & " not found!")
+                        Throw New ApplicationException("Memory " & intTemp & " not found!")
                     End If
 
                     strMemoryGroup = CStr(NoNull(rowsIndex(0)("Group"), GetType(System.String), ""))

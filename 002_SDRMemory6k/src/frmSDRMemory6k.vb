@@ -61,7 +61,7 @@ Public Class frmSDRMemory6k
     SetInvariantCulture()
 
     Try
-      Dim sb As String = ""
+      Dim ErrMsg As String = ""
 
       ' Initialize the ASCII character table needed for program operations...
       InitASCII()
@@ -76,7 +76,7 @@ Public Class frmSDRMemory6k
                                       MyInfo.Author,
                                       MyInfo.Website, True, True)
 
-      If Not CheckForNewVersion(sb) Then MsgBox(sb, MsgBoxStyle.Exclamation, "ERROR CHECKING FOR UPDATES!")
+      If Not CheckForNewVersion(ErrMsg) Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation, "ERROR CHECKING FOR UPDATES!")
 
       ' Make sure SmartSDR is running before proceeding...
       Do While Not SmartSDRisRunning()
@@ -102,17 +102,17 @@ Public Class frmSDRMemory6k
 
       ' Any ApplicationException thrown during startup is shown by the Catch below, and then the
       ' program exits.
-      If Not LoadSetupDataFile(SetupDataFile, dsSetup, sb) Then
-        Throw New ApplicationException("Error loading program setup data." & vbCrLf & vbCrLf & sb)
+      If Not LoadSetupDataFile(SetupDataFile, dsSetup, ErrMsg) Then
+        Throw New ApplicationException("Error loading program setup data." & vbCrLf & vbCrLf & ErrMsg)
       End If
 
       ' LOAD THE SETTINGS DATA...
       If Not My.Computer.FileSystem.FileExists(SettingsDataFile) Then
-        If Not CreateSettingsDataFile(SettingsDataFile, sb) Then Throw New ApplicationException("Error creating program settings data file." & vbCrLf & vbCrLf & sb)
+        If Not CreateSettingsDataFile(SettingsDataFile, ErrMsg) Then Throw New ApplicationException("Error creating program settings data file." & vbCrLf & vbCrLf & ErrMsg)
       End If
 
-      If Not LoadXMLdata(SettingsDataFile, dsSettings, Nothing, sb) Then
-        Throw New ApplicationException("Error loading program settings data." & vbCrLf & vbCrLf & sb)
+      If Not LoadXMLdata(SettingsDataFile, dsSettings, Nothing, ErrMsg) Then
+        Throw New ApplicationException("Error loading program settings data." & vbCrLf & vbCrLf & ErrMsg)
       Else
 
         ' Ensure the CanChangeTXpower setting is present...
@@ -143,8 +143,8 @@ Public Class frmSDRMemory6k
         ' A memories file with a Favorites table is in the layout that ConvertMemoriesDataFile
         ' rewrites. If that fails, the file is kept and the start ends with the reason.
         If dsMem.Tables.Contains("Favorites") Then
-          If Not ConvertMemoriesDataFile(MemoriesDataFile, sb) Then
-            Throw New ApplicationException("Error converting memory data file!" & vbCrLf & vbCrLf & sb)
+          If Not ConvertMemoriesDataFile(MemoriesDataFile, ErrMsg) Then
+            Throw New ApplicationException("Error converting memory data file!" & vbCrLf & vbCrLf & ErrMsg)
           End If
         End If
 
@@ -153,7 +153,7 @@ Public Class frmSDRMemory6k
       dsMemories = New SDRMemory6k.dsSDRMemory6k
 
       If Not IO.File.Exists(MemoriesDataFile) Then
-        If Not CreateMemoryDataFile(MemoriesDataFile, sb) Then Throw New ApplicationException("Error creating memory data file!" & vbCrLf & vbCrLf & sb)
+        If Not CreateMemoryDataFile(MemoriesDataFile, ErrMsg) Then Throw New ApplicationException("Error creating memory data file!" & vbCrLf & vbCrLf & ErrMsg)
       End If
 
       dsMemories.ReadXml(MemoriesDataFile)
