@@ -535,9 +535,9 @@ Public Class dlgEditMemory
     Private Function SaveMemory(RecNr As Integer, Optional ByRef ErrMsg As String = "") As Boolean
         Try
             Dim Data() As DataRow
-            ' NEW_MEMORY builds a new row, which is added to the table only at the end. Otherwise the row
-            ' with that Index is edited in place. An index with no row leaves Data empty, so
-            ' Data(0) throws and an error message is returned.
+            ' NEW_MEMORY builds a new row, which is added to the table only at the end. Otherwise
+            ' the row with that Index is edited in place. An index with no row leaves Data empty,
+            ' so Data(0) throws and an error message is returned.
             If RecNr = NEW_MEMORY Then
                 ReDim Data(0)
                 Data(0) = dsMemories.Tables("Memories").NewRow
